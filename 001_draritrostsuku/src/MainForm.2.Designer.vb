@@ -1,0 +1,57 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStrip1 As ToolStrip
+    Friend WithEvents tsbOpen As ToolStripButton
+    Friend WithEvents tsbRightRotate As ToolStripButton
+    Friend WithEvents StatusStrip1 As StatusStrip
+    Friend WithEvents ToolStripContainer1 As ToolStripContainer
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents tmiFile As ToolStripMenuItem
+    Friend WithEvents tmiFileOpen As ToolStripMenuItem
+    Friend WithEvents tmiView As ToolStripMenuItem
+    Friend WithEvents tmiPreview As ToolStripMenuItem
+    Friend WithEvents tmiSetting As ToolStripMenuItem
+    Friend WithEvents tmiFileSave As ToolStripMenuItem
+    Friend WithEvents SaveFileDialog1 As SaveFileDialog
+    Friend WithEvents tsbOutput As ToolStripButton
+    Friend WithEvents tmiTool As ToolStripMenuItem
+    Friend WithEvents tmiAutoPassport As ToolStripMenuItem
+    Friend WithEvents ToolStrip3 As ToolStrip
+    Friend WithEvents tcbScale As ToolStripComboBox
+    Friend WithEvents ToolStrip2 As ToolStrip
+    Friend WithEvents ToolStripLabel1 As ToolStripLabel
+    Friend WithEvents tsbHCenter As ToolStripButton
+    Friend WithEvents tsbVCenter As ToolStripButton
+    Friend WithEvents ToolStripLabel2 As ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents tsbTilt As ToolStripButton
+    Friend WithEvents Undo As ToolStripButton
+    Friend WithEvents Redo As ToolStripButton
+    Friend WithEvents tmiTilt As ToolStripMenuItem
+    Friend WithEvents tslInfo As ToolStripStatusLabel
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents tmiUndo As ToolStripMenuItem
+    Friend WithEvents tmiRedo As ToolStripMenuItem
+    Friend WithEvents tmiExit As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents tmiPrint As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents tmiAutoOriginal As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents tmiAutoSetting As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents tmiRightRotate As ToolStripMenuItem
+    Friend WithEvents tmiLeftRotate As ToolStripMenuItem
+    Friend WithEvents tsbLeftRotate As ToolStripButton
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator11 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents tsbAutoPassport As ToolStripButton
+End Class

@@ -1,0 +1,51 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsbAutoOriginal As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmiVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tmiCheckVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmiSetting2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainPanel As System.Windows.Forms.Panel
+    Friend WithEvents tsbPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 選択中のタブを削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 機能の追加ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmiLink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tmiGradeup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 明度コントラストToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 色調補正ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents モノクロ化ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents セピア化ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ネガポジ変換ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents すべてのタブを閉じるToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmiFileSaveOverwrite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmiEzSetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbTilt2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tmiTilt2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents オプション設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 印刷機能ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 傾き補正ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ダブルプリントToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents picPreview As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnEzSetting As System.Windows.Forms.Button
+    Friend WithEvents btnAutoPassport As System.Windows.Forms.Button
+    Friend WithEvents btnAutoOriginal As System.Windows.Forms.Button
+    Friend WithEvents btnFileSave As System.Windows.Forms.Button
+End Class
