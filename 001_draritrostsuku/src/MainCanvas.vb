@@ -41,7 +41,7 @@ Public Class MainCanvas
         Return PhotoBoxData
     End Function
 
-    Public Sub SetImage(ByVal Filename As String, ByVal newPhotoBoxData As PhotoBoxData)
+    Public Overloads Sub SetImage(ByVal Filename As String, ByVal newPhotoBoxData As PhotoBoxData)
         MyBase.SetImage(Filename)
         '選択範囲の初期設定
 
@@ -86,7 +86,7 @@ Public Class MainCanvas
             If item.Id = &H9003 And item.Type = 2 Then
                 '項目番号36867が該当の日付項目
 
-                Dim onjDateTakenString As String = Text.Encoding.ASCII.GetString(item.Value).Trim(ChrW(0))
+                Dim onjDateTakenString As String = System.Text.Encoding.ASCII.GetString(item.Value).Trim(ChrW(0))
                 takensDate = DateTime.ParseExact(onjDateTakenString, "yyyy:MM:dd HH:mm:ss", Nothing)
                 Exit For
 
@@ -230,7 +230,7 @@ Public Class MainCanvas
             End If
             ' Only size 1 is checked. The page has already been cleared when this message stops
             ' the drawing.
-            If CalcPics(PrintableArea.Size, _localsettings.PhotoSize, New Point(CInt(MarginLeft), CInt(MarginTop)), _localsettings.ExtraSpace, _localsettings.PeriodSpaceX, _localsettings.PeriodSpaceY, False) = 0 Then
+            If CommonMethods.CalcPics(PrintableArea.Size, _localsettings.PhotoSize, New Point(CInt(MarginLeft), CInt(MarginTop)), _localsettings.ExtraSpace, _localsettings.PeriodSpaceX, _localsettings.PeriodSpaceY, False) = 0 Then
                 Throw New BusinessException("印刷可能領域が狭すぎます。もう少し大きい用紙を指定してください。")
             End If
 
@@ -498,25 +498,25 @@ Public Class MainCanvas
         If e.Button = Windows.Forms.MouseButtons.Left Then
             'マウス左押下
 
-            If cond = DragCondition.Passport Then
+            If cond = DragCondition.AutoPassport Then
                 'パスポート
-                If clickCond = ClickCondition.First Then
+                If clickCond = ClickCondition.Center Then
                     '頭頂点
 
                     MainForm.StatusMessage("[パスポートトリミング] 頭の頂点を決定してください。", False)
                     xCenter = e.Location.X
-                    clickCond = ClickCondition.Second
+                    clickCond = ClickCondition.Head
                     pbxMain.Invalidate()
 
-                ElseIf clickCond = ClickCondition.Second Then
+                ElseIf clickCond = ClickCondition.Head Then
                     'あご頂点
 
                     MainForm.StatusMessage("[パスポートトリミング] あごの頂点を決定してください。", False)
                     yHead = e.Location.Y
-                    clickCond = ClickCondition.Third
+                    clickCond = ClickCondition.Chin
                     pbxMain.Invalidate()
 
-                ElseIf clickCond = ClickCondition.Third Then
+                ElseIf clickCond = ClickCondition.Chin Then
                     ' A chin click that is not below the head top is ignored, and the state stays
                     ' Third.
                     If yHead < e.Location.Y Then
@@ -544,19 +544,19 @@ Public Class MainCanvas
                                 MsgBox("選択される範囲が画像の外側にはみ出しているため、パスポートトリミングが適用できませんでした。" & vbCrLf & "頭上や顔の周りに、もう少しスペースがある写真を利用してください。", MsgBoxStyle.Exclamation, MainForm.AppTitle)
                                 Undo()
 
-                                cond = DragCondition.Normaled
+                                cond = DragCondition.Created
                                 MainForm.StatusMessage("[パスポートトリミング] パスポートトリミングが適用できませんでした。", True)
                             Else
                                 MsgBox("パスポートトリミングを適用しましたが、選択範囲が画像の外側にはみ出しています。", MsgBoxStyle.Exclamation, MainForm.AppTitle)
 
-                                cond = DragCondition.Normaled
+                                cond = DragCondition.Created
 
                                 RaiseEvent SelectedRegionCreated()
                             End If
 
                         Else
 
-                            cond = DragCondition.Normaled
+                            cond = DragCondition.Created
 
                             RaiseEvent SelectedRegionCreated()
 
@@ -566,25 +566,25 @@ Public Class MainCanvas
                     End If
                 End If
 
-            ElseIf cond = DragCondition.Auto Then
+            ElseIf cond = DragCondition.AutoOriginal Then
                 'オート
-                If clickCond = ClickCondition.First Then
+                If clickCond = ClickCondition.Center Then
                     'オートトリミング
 
                     MainForm.StatusMessage("[オートトリミング] 頭の頂点を決定してください。", False)
                     xCenter = e.Location.X
-                    clickCond = ClickCondition.Second
+                    clickCond = ClickCondition.Head
                     pbxMain.Invalidate()
 
-                ElseIf clickCond = ClickCondition.Second Then
+                ElseIf clickCond = ClickCondition.Head Then
                     'オートトリミング
 
                     MainForm.StatusMessage("[オートトリミング] あごの頂点を決定してください。", False)
                     yHead = e.Location.Y
-                    clickCond = ClickCondition.Third
+                    clickCond = ClickCondition.Chin
                     pbxMain.Invalidate()
 
-                ElseIf clickCond = ClickCondition.Third Then
+                ElseIf clickCond = ClickCondition.Chin Then
                     If yHead < e.Location.Y Then
                         MainForm.StatusMessage("[オートトリミング] オートトリミングを適用しました。", False)
                         yChin = e.Location.Y
@@ -608,19 +608,19 @@ Public Class MainCanvas
                                 MsgBox("選択される範囲が画像の外側にはみ出しているため、オートトリミングが適用できませんでした。" & vbCrLf & "頭上や顔の周りに、もう少しスペースがある写真を利用してください。", MsgBoxStyle.Exclamation, MainForm.AppTitle)
                                 Undo()
 
-                                cond = DragCondition.Normaled
+                                cond = DragCondition.Created
                                 MainForm.StatusMessage("[オートトリミング] オートトリミングが適用できませんでした。", True)
                             Else
                                 MsgBox("オートトリミングを適用しましたが、選択範囲が画像の外側にはみ出しています。", MsgBoxStyle.Exclamation, MainForm.AppTitle)
 
-                                cond = DragCondition.Normaled
+                                cond = DragCondition.Created
 
                                 RaiseEvent SelectedRegionCreated()
                             End If
 
                         Else
 
-                            cond = DragCondition.Normaled
+                            cond = DragCondition.Created
 
                             RaiseEvent SelectedRegionCreated()
 
@@ -630,16 +630,16 @@ Public Class MainCanvas
                     End If
                 End If
 
-            ElseIf cond = DragCondition.Tilt Then
+            ElseIf cond = DragCondition.TiltModify Then
                 '傾き修正
-                If clickCond = ClickCondition.TiltFirst Then
+                If clickCond = ClickCondition.First Then
                     '水平傾き制御
                     MainForm.StatusMessage("[傾き補正(水平)] 終点を決定してください。（赤いラインが両眼に対して平行になるように）", False)
                     pFirst = e.Location
-                    clickCond = ClickCondition.TiltSecond
+                    clickCond = ClickCondition.Second
                     pbxMain.Invalidate()
 
-                ElseIf clickCond = ClickCondition.TiltSecond Then
+                ElseIf clickCond = ClickCondition.Second Then
 
                     ' A second click on the first point is ignored, because it gives no direction.
                     If pFirst <> e.Location Then
@@ -647,7 +647,7 @@ Public Class MainCanvas
                         MainForm.StatusMessage("[傾き補正(水平)] 顔の傾きを補正しました。", False)
                         pSecond = e.Location
                         clickCond = ClickCondition.None
-                        cond = DragCondition.Normaled
+                        cond = DragCondition.Created
                         pbxMain.Invalidate()
 
                         Me.TiltImage(pFirst, pSecond)
@@ -667,23 +667,23 @@ Public Class MainCanvas
 
                 End If
 
-            ElseIf cond = DragCondition.TiltV Then
+            ElseIf cond = DragCondition.TiltModifyV Then
                 '傾き修正
-                If clickCond = ClickCondition.TiltFirst Then
+                If clickCond = ClickCondition.First Then
                     '垂直傾き制御
                     MainForm.StatusMessage("[傾き補正(垂直)] 終点を決定してください。（赤いラインが顔の中心線に平行になるように）", False)
                     pFirst = e.Location
-                    clickCond = ClickCondition.TiltSecond
+                    clickCond = ClickCondition.Second
                     pbxMain.Invalidate()
 
-                ElseIf clickCond = ClickCondition.TiltSecond Then
+                ElseIf clickCond = ClickCondition.Second Then
 
                     If pFirst <> e.Location Then
                         '垂直傾き制御
                         MainForm.StatusMessage("[傾き補正(垂直)] 顔の傾きを補正しました。", False)
                         pSecond = e.Location
                         clickCond = ClickCondition.None
-                        cond = DragCondition.Normaled
+                        cond = DragCondition.Created
                         pbxMain.Invalidate()
 
                         Me.TiltImageV(pFirst, pSecond)
@@ -718,16 +718,16 @@ Public Class MainCanvas
                         ' The undo entry is pushed while sPoint and ePoint still hold the old
                         ' selection.
                         Select Case cond
-                            Case DragCondition.Move
-                                cond = DragCondition.Normaled
+                            Case DragCondition.Moving
+                                cond = DragCondition.Created
                                 InsertUndoStack("選択範囲の移動", False, RotateFlipType.RotateNoneFlipNone)
-                            Case DragCondition.MoveNE, DragCondition.MoveNW, DragCondition.MoveSE, DragCondition.MoveSW, DragCondition.MoveE, DragCondition.MoveW, DragCondition.MoveN, DragCondition.MoveS
-                                cond = DragCondition.Normaled
+                            Case DragCondition.SizingNE, DragCondition.SizingNW, DragCondition.SizingSE, DragCondition.SizingSW, DragCondition.SizingEast, DragCondition.SizingWest, DragCondition.SizingNorth, DragCondition.SizingSouth
+                                cond = DragCondition.Created
                                 InsertUndoStack("選択範囲のサイズ変更", False, RotateFlipType.RotateNoneFlipNone)
                         End Select
 
                         sPoint = p : ePoint = ep
-                        cond = DragCondition.Normaled
+                        cond = DragCondition.Created
                         PreviewPictureBox.Image = PreviewImage()
                         pbxMain.Invalidate()
                         brdr.Dispose() : g.Dispose()
@@ -739,42 +739,42 @@ Public Class MainCanvas
         ElseIf e.Button = Windows.Forms.MouseButtons.Right Then
             'マウス右押下
 
-            If cond = DragCondition.Passport Then
+            If cond = DragCondition.AutoPassport Then
                 'パスポート
                 If MessageBox.Show("処理を中断してもよろしいですか？", "パスポートトリミング", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
                     MainForm.StatusMessage("[パスポートトリミング] 処理を中断しました。", True)
                     clickCond = ClickCondition.None
-                    cond = DragCondition.Normaled
+                    cond = DragCondition.Created
                     RaiseEvent SelectedRegionCreated()
                     pbxMain.Invalidate()
                 End If
 
-            ElseIf cond = DragCondition.Auto Then
+            ElseIf cond = DragCondition.AutoOriginal Then
                 'オート
                 If MessageBox.Show("処理を中断してもよろしいですか？", "オートトリミング", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
                     MainForm.StatusMessage("[オートトリミング] 処理を中断しました。", True)
                     clickCond = ClickCondition.None
-                    cond = DragCondition.Normaled
+                    cond = DragCondition.Created
                     RaiseEvent SelectedRegionCreated()
                     pbxMain.Invalidate()
                 End If
 
-            ElseIf cond = DragCondition.Tilt Then
+            ElseIf cond = DragCondition.TiltModify Then
                 '水平傾き制御
                 If MessageBox.Show("処理を中断してもよろしいですか？", "傾き補正(水平)", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
                     MainForm.StatusMessage("[傾き補正(水平)] 処理を中断しました。", True)
                     clickCond = ClickCondition.None
-                    cond = DragCondition.Normaled
+                    cond = DragCondition.Created
                     RaiseEvent SelectedRegionCreated()
                     pbxMain.Invalidate()
                 End If
 
-            ElseIf cond = DragCondition.TiltV Then
+            ElseIf cond = DragCondition.TiltModifyV Then
                 '垂直傾き制御
                 If MessageBox.Show("処理を中断してもよろしいですか？", "傾き補正(垂直)", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
                     MainForm.StatusMessage("[傾き補正(垂直)] 処理を中断しました。", True)
                     clickCond = ClickCondition.None
-                    cond = DragCondition.Normaled
+                    cond = DragCondition.Created
                     RaiseEvent SelectedRegionCreated()
                     pbxMain.Invalidate()
                 End If
@@ -794,7 +794,7 @@ Public Class MainCanvas
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.High
         e.Graphics.DrawImage(_inputMiniBitmap, 0, 0, CSng(_scale * _inputBitmap.Width), CSng(_scale * _inputBitmap.Height))
 
-        If cond = DragCondition.Normaled Then
+        If cond = DragCondition.Created Then
             Dim pn As New Pen(Color.Navy, CSng(DragLineWidth))
             Dim brdr As New SolidBrush(Color.FromArgb(128, 0, 0, 0))
 
@@ -855,7 +855,7 @@ Public Class MainCanvas
 
     Protected Sub MainCanvas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set through the property, so the base class gets the defaults too.
-        Settings = LoadDefault()
+        Settings = CommonMethods.LoadDefault()
     End Sub
 
     ''' <summary>

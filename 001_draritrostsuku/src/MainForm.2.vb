@@ -447,7 +447,7 @@ Partial Public Class MainForm
             ' adding one.
             tb.Text = "New Tab"
             Dim tm As MainCanvas = New MainCanvas
-            tm.Settings = LoadDefault()
+            tm.Settings = CommonMethods.LoadDefault()
             tm.PreviewPictureBox = Me.picPreview
             tm.MovingLimit = My.Settings.MovingLimit
             tm.Dock = DockStyle.Fill

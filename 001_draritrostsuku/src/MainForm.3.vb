@@ -546,7 +546,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub TabControl_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl.SelectedIndexChanged
-        If Not IsNothing(Me.TabControl.SelectedTab) Then
+        If Not IsNothing(Me.TabControl.SelectedTab) AndAlso Not IsNothing(Me.tcbScale.SelectedItem) Then
             ' A scale item such as "150%" sets ImageScale to 1.5 and turns auto sizing off. Any
             ' item without "%" fits the image to the window.
             If Me.tcbScale.SelectedItem.ToString.IndexOf("%") <> -1 Then

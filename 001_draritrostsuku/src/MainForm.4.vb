@@ -276,7 +276,7 @@ Partial Public Class MainForm
     End Sub
     Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         ' Printing needs a selected region, because that region defines the photo area.
-        If DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).DragCondition = DragCondition.after_select_area Then
+        If DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).DragCondition = DragCondition.Created Then
             ShowPrintPreview()
         Else
             MessageBox.Show("証明写真として印刷する範囲を選択してください。", _appTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

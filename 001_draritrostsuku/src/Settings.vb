@@ -1,3 +1,4 @@
+<System.Xml.Serialization.XmlInclude(GetType(SizeSet))>
 Public Class Settings
 	Inherits draritro.cmnlib.SettingsBase
 	Public Sub New()

@@ -15,7 +15,7 @@ Public Class SizeAddForm
     Try
 
 
-      If (_mode = SizeSetEnum.Photo) Then
+      If (_mode = SizeSetEnum.PhotoSize) Then
         Me.Label6.Text = "写真サイズの追加"
         _size = CommonMethods.LoadPhotoSize()
       Else
@@ -45,7 +45,7 @@ Public Class SizeAddForm
     ' The spin boxes already limit height and width to 1–300 mm.
     _size.Add(New SizeSet(txtName.Text, nudHeight.Value, nudWidth.Value))
 
-    If (_mode = SizeSetEnum.Photo) Then
+    If (_mode = SizeSetEnum.PhotoSize) Then
       CommonMethods.SavePhotoSize(_size)
     Else
       CommonMethods.SavePrintSize(_size)
