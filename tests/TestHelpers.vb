@@ -50,7 +50,9 @@ Friend Module Ui
         AddHandler timer.Tick, Sub()
                                    Dim box = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso Not before.Contains(f))
                                    If box Is Nothing OrElse shown.Count >= results.Length Then Return
-                                   shown.Add(box.Text & ":" & String.Join("|", box.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                   ' Mono's message box draws its text itself and keeps it in msgbox_text.
+                                   Dim message = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                   shown.Add(box.Text & ":" & If(message IsNot Nothing, CStr(message.GetValue(box)), String.Join("|", box.Controls.Cast(Of Control).Select(Function(c) c.Text))))
                                    box.DialogResult = results(shown.Count - 1)
                                End Sub
         timer.Start()
