@@ -715,6 +715,7 @@ Public Class MainCanvasBase
     Public Sub ImageRelease()
         If Not IsNothing(_inputBitmap) Then
             _inputBitmap.Dispose()
+            _inputBitmap = Nothing
         End If
     End Sub
 
