@@ -215,10 +215,16 @@ Public Class CommonMethods
         ' With InfoOnly set, only PhotoBoxData.xml is rewritten, and any existing JPEG files are
         ' kept.
         If Not InfoOnly Then
+            ' The JPEG files are written through FileStream, which maps the "\" paths the way the
+            ' other managed file calls here do (under Mono, GDI+'s Save(path) does not).
             Dim ThumbPath As String = appPath & "\thumbnail.jpg"
-            data.Thumbnail.Save(ThumbPath, GetImageCodecInfo("image/jpeg"), GetEncoderParameters(95))
+            Using ts As New FileStream(ThumbPath, FileMode.Create, FileAccess.Write)
+                data.Thumbnail.Save(ts, GetImageCodecInfo("image/jpeg"), GetEncoderParameters(95))
+            End Using
             Dim ImagePath As String = appPath & "\image.jpg"
-            data.Image.Save(ImagePath, GetImageCodecInfo("image/jpeg"), GetEncoderParameters(95))
+            Using ims As New FileStream(ImagePath, FileMode.Create, FileAccess.Write)
+                data.Image.Save(ims, GetImageCodecInfo("image/jpeg"), GetEncoderParameters(95))
+            End Using
         End If
         ' The time is set on the caller's object before serializing, so the XML and the in-memory
         ' item carry the same AddedDate.

@@ -60,14 +60,17 @@ Public Class PhotoBoxForm
             ' assignment matches nothing and they show without a picture.
             If Directory.Exists(path & "\" & data.ID) AndAlso File.Exists(path & "\" & data.ID & "\thumbnail.jpg") Then
                 Dim bmp As System.Drawing.Image
-                ' Image.FromFile keeps the file locked until the image is disposed, so bmp is
-                ' disposed below to free thumbnail.jpg.
-                bmp = System.Drawing.Image.FromFile(path & "\" & data.ID & "\thumbnail.jpg")
+                ' The image needs its stream until it is disposed, so bmp is disposed and the
+                ' stream closed below to free thumbnail.jpg. FileStream maps the "\" path.
+                Dim fs As New FileStream(path & "\" & data.ID & "\thumbnail.jpg", FileMode.Open, FileAccess.Read)
+                bmp = System.Drawing.Image.FromStream(fs)
                 Dim thumb As System.Drawing.Image
                 thumb = createThumbnail(bmp, width, heigth, padding)
+                ' thumb is not disposed: the ImageList may build its own copy from it only when the
+                ' list is first drawn (Mono does).
                 Me.ImageList1.Images.Add(data.ID, thumb)
                 bmp.Dispose()
-                thumb.Dispose()
+                fs.Close()
             End If
         Next
 
@@ -99,6 +102,9 @@ Public Class PhotoBoxForm
         ' overwrites selectedData.
         Dim slctData As PhotoBoxData = Me.selectedData
 
+        ' The old items go first: Mono's ListView lays the icons out again on each Groups.Add and
+        ' divides by zero while items still refer to the cleared groups.
+        Me.ListView1.Items.Clear()
         Me.ListView1.Groups.Clear()
         Select Case Me.mode
             Case GroupMode.AddedDate
@@ -155,6 +161,8 @@ Public Class PhotoBoxForm
         For Each data As PhotoBoxData In Me.box.Items()
             Dim lvi As New ListViewItem()
             lvi.Name = data.ID
+            ' The lookups read SubItems(0).Name, which is the item's Name on .NET but not on Mono.
+            lvi.SubItems(0).Name = data.ID
             lvi.Text = data.Name
             lvi.ImageKey = data.ID
             ' Each group lookup must use the same key format as the group creation above, or the
