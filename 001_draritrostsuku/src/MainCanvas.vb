@@ -543,6 +543,8 @@ Public Class MainCanvas
                             If Me.MovingLimit Then
                                 MsgBox("選択される範囲が画像の外側にはみ出しているため、パスポートトリミングが適用できませんでした。" & vbCrLf & "頭上や顔の周りに、もう少しスペースがある写真を利用してください。", MsgBoxStyle.Exclamation, MainForm.AppTitle)
                                 Undo()
+                                ' As after a trial tilt, the refused box is not kept for redo.
+                                RedoClear()
 
                                 cond = DragCondition.Created
                                 MainForm.StatusMessage("[パスポートトリミング] パスポートトリミングが適用できませんでした。", True)
@@ -607,6 +609,8 @@ Public Class MainCanvas
                             If Me.MovingLimit Then
                                 MsgBox("選択される範囲が画像の外側にはみ出しているため、オートトリミングが適用できませんでした。" & vbCrLf & "頭上や顔の周りに、もう少しスペースがある写真を利用してください。", MsgBoxStyle.Exclamation, MainForm.AppTitle)
                                 Undo()
+                                ' As after a trial tilt, the refused box is not kept for redo.
+                                RedoClear()
 
                                 cond = DragCondition.Created
                                 MainForm.StatusMessage("[オートトリミング] オートトリミングが適用できませんでした。", True)

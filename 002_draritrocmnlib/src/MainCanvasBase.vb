@@ -52,7 +52,9 @@ Public Class MainCanvasBase
 
             fs = New System.IO.FileStream(Filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             _inputFileName = Filename
-            _inputBitmap = New Bitmap(fs)
+            ' libgdiplus reads the EXIF items only when it opens the file by name, so the picture is read
+            ' from the stream's full path.
+            _inputBitmap = New Bitmap(fs.Name)
 
             Call Me.AdjustSize()
 
@@ -61,6 +63,11 @@ Public Class MainCanvasBase
             Else
                 _propertyItems = Nothing
             End If
+            ' libgdiplus crashes turning a 24-bit picture (any JPEG) once it has been drawn, so the
+            ' picture is kept as a 32-bit copy, and the file is let go.
+            Using org As Bitmap = _inputBitmap
+                _inputBitmap = New Bitmap(org)
+            End Using
 
             ' Using the screen DPI keeps DrawImageUnscaled, used by tilt correction, from resizing
             ' the picture by the file's own DPI.
@@ -600,6 +607,8 @@ Public Class MainCanvasBase
 #Region "模様の検出（自動検出）"
     Public Sub AutoPassport()
         RaiseEvent StatusMessage("[パスポートトリミング] 顔の中心を決定してください。")
+        ' The box before the clicks, which a refused result is undone to.
+        Call Me.InsertUndoStack("パスポートトリミング", False)
         cond = DragCondition.AutoPassport
         clickCond = ClickCondition.Center
         _sPoint = sPoint
@@ -609,6 +618,8 @@ Public Class MainCanvasBase
 
     Public Sub AutoOriginal()
         RaiseEvent StatusMessage("[オートトリミング] 顔の中心を決定してください。")
+        ' The box before the clicks, which a refused result is undone to.
+        Call Me.InsertUndoStack("オートトリミング", False)
         cond = DragCondition.AutoOriginal
         clickCond = ClickCondition.Center
         _sPoint = sPoint
@@ -1034,11 +1045,11 @@ Public Class MainCanvasBase
                         sPos3.Y = 0
                     End If
                     If (ePos3.X > Me.pbxMain.Width - 1) Then
-                        sPos3.X = sPos3.X - (ePos3.X - Me.pbxMain.Width - 1)
+                        sPos3.X = sPos3.X - (ePos3.X - (Me.pbxMain.Width - 1))
                         ePos3.X = Me.pbxMain.Width - 1
                     End If
                     If (ePos3.Y > Me.pbxMain.Height - 1) Then
-                        sPos3.Y = sPos3.Y - (ePos3.Y - Me.pbxMain.Height - 1)
+                        sPos3.Y = sPos3.Y - (ePos3.Y - (Me.pbxMain.Height - 1))
                         ePos3.Y = Me.pbxMain.Height - 1
                     End If
 
@@ -1329,6 +1340,10 @@ Public Class MainCanvasBase
         End Select
     End Sub
 
+    ' Arrow keys stay with the canvas for the KeyUp below; otherwise Mono moves the focus on them.
+    Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
+        Return keyData = Keys.Up OrElse keyData = Keys.Down OrElse keyData = Keys.Left OrElse keyData = Keys.Right OrElse MyBase.IsInputKey(keyData)
+    End Function
     ''' <summary>
     ''' Arrow keys nudge the box by one display pixel per key release, with no edge limit and no
     ''' undo entry.
