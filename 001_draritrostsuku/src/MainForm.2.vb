@@ -414,6 +414,9 @@ Partial Public Class MainForm
         MenuStrip1.Location = New Point(0, 0)
         ToolStrip1.Location = New Point(0, MenuStrip1.Height)
         ToolStrip2.Location = New Point(ToolStrip1.Width, ToolStrip1.Top)
+        ' Mono sizes this strip before its buttons take their final size, which cuts off the last button
+        ' (横); the strip is given the width its laid-out buttons need.
+        ToolStrip2.AutoSize = False : ToolStrip2.PerformLayout() : ToolStrip2.Width = ToolStrip2.PreferredSize.Width
         ToolStrip3.Location = New Point(ToolStrip2.Left + ToolStrip2.Width, ToolStrip1.Top)
         ' The free-edition layout is applied before anything else reads the title or version text.
         If My.Settings.FreeVersion Then
@@ -493,6 +496,8 @@ Partial Public Class MainForm
                 EzSettingFormOpen("")
             End If
         End If
+        ' A photo opened above drew its preview before the window was shown, where it did not stay.
+        SetPreviewImage()
         ' These handlers are attached last, so the sizing and splitter changes made during loading
         ' do not trigger them.
         AddHandler Me.picPreview.SizeChanged, AddressOf picPreview_SizeChanged
