@@ -340,6 +340,8 @@ Partial Public Class MainForm
 
         Try
             Dim ppvs As PageSettings = Me.PrintDocument1.DefaultPageSettings
+            ' Mono reports an empty PrintableArea; the whole paper is the area then.
+            Dim area As RectangleF = If(ppvs.PrintableArea.IsEmpty, New RectangleF(0, 0, ppvs.PaperSize.Width, ppvs.PaperSize.Height), ppvs.PrintableArea)
 
             Dim rtf As RectangleF
 
@@ -349,17 +351,17 @@ Partial Public Class MainForm
                     ' PageSettings gives hundredths of an inch, and / 10 * 2.54 turns that into
                     ' millimetres. Example: 400 becomes 101.6 mm. In preview the graphics origin
                     ' is the paper corner, so the rectangle is moved by the hard margin.
-                    rtf = New RectangleF((ppvs.HardMarginX / 10 * 2.54!), (ppvs.HardMarginY / 10 * 2.54!), (ppvs.PrintableArea.Width / 10 * 2.54!), (ppvs.PrintableArea.Height / 10 * 2.54!))
+                    rtf = New RectangleF((ppvs.HardMarginX / 10 * 2.54!), (ppvs.HardMarginY / 10 * 2.54!), (area.Width / 10 * 2.54!), (area.Height / 10 * 2.54!))
                 Else
-                    rtf = New RectangleF((ppvs.HardMarginX / 10 * 2.54!), (ppvs.HardMarginY / 10 * 2.54!), (ppvs.PrintableArea.Height / 10 * 2.54!), (ppvs.PrintableArea.Width / 10 * 2.54!))
+                    rtf = New RectangleF((ppvs.HardMarginX / 10 * 2.54!), (ppvs.HardMarginY / 10 * 2.54!), (area.Height / 10 * 2.54!), (area.Width / 10 * 2.54!))
                 End If
             Else
                 If ppvs.Landscape = False Then
                     ' On a real printer the origin is already at the printable area, so no offset
                     ' is added.
-                    rtf = New RectangleF(0, 0, (ppvs.PrintableArea.Width / 10 * 2.54!), (ppvs.PrintableArea.Height / 10 * 2.54!))
+                    rtf = New RectangleF(0, 0, (area.Width / 10 * 2.54!), (area.Height / 10 * 2.54!))
                 Else
-                    rtf = New RectangleF(0, 0, (ppvs.PrintableArea.Height / 10 * 2.54!), (ppvs.PrintableArea.Width / 10 * 2.54!))
+                    rtf = New RectangleF(0, 0, (area.Height / 10 * 2.54!), (area.Width / 10 * 2.54!))
                 End If
             End If
             ' The hard margin is subtracted so that PrintMarginLeft and PrintMarginTop are

@@ -20,6 +20,8 @@ Public Class PrintPrevForm
     Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         If MainForm.TrialCountUpCheck = False Then Exit Sub
         Try
+            ' Mono's preview control leaves its preview controller on the document: Mono's default one prints.
+            MainForm.PrintDocument1.PrintController = New Printing.StandardPrintController()
             MainForm.PrintDocument1.Print()
             ' A print is counted only after Print returns without throwing.
             MainForm.TrialCountUp()

@@ -179,6 +179,8 @@ Public Class PrintSettingForm
         ' Trial count and saved flag change only when Print returns without an exception. The form
         ' closes in every case.
         Try
+            ' Mono's preview control leaves its preview controller on the document: Mono's default one prints.
+            MainForm.PrintDocument1.PrintController = New StandardPrintController()
             MainForm.PrintDocument1.Print()
             MainForm.TrialCountUp()
             MainForm.SetSavedFlg()
@@ -203,7 +205,9 @@ Public Class PrintSettingForm
 			Dim _settings As PageSettings = PrintDocument.DefaultPageSettings
 			' PrintableArea is in hundredths of an inch, so /10*2.54 gives millimetres. For
 			' example, 800 becomes 80 * 2.54 = 203.2 mm.
-			Dim _r As New RectangleF(0, 0, _settings.PrintableArea.Width / 10 * 2.54F, _settings.PrintableArea.Height / 10 * 2.54F)
+			' Mono reports an empty PrintableArea; the whole paper is the area then.
+			Dim _area As RectangleF = If(_settings.PrintableArea.IsEmpty, New RectangleF(0, 0, _settings.PaperSize.Width, _settings.PaperSize.Height), _settings.PrintableArea)
+			Dim _r As New RectangleF(0, 0, _area.Width / 10 * 2.54F, _area.Height / 10 * 2.54F)
 			' The user margin counts from the paper edge, but the layout starts at the printable
 			' area. The hard margin is therefore subtracted: a 10 mm margin with HardMarginX 25
 			' (6.35 mm) gives 3.65 mm.
@@ -220,7 +224,9 @@ Public Class PrintSettingForm
 		If flgLoad OrElse ignoreFlg Then
 			Me.Cursor = Cursors.AppStarting
 			Dim _settings As PageSettings = PrintDocument.DefaultPageSettings
-			Dim _r As New RectangleF(0, 0, _settings.PrintableArea.Width / 10 * 2.54F, _settings.PrintableArea.Height / 10 * 2.54F)
+			' Mono reports an empty PrintableArea; the whole paper is the area then.
+			Dim _area As RectangleF = If(_settings.PrintableArea.IsEmpty, New RectangleF(0, 0, _settings.PaperSize.Width, _settings.PaperSize.Height), _settings.PrintableArea)
+			Dim _r As New RectangleF(0, 0, _area.Width / 10 * 2.54F, _area.Height / 10 * 2.54F)
 			Dim _p As New PointF(Me.nudMarginLeft.Value - _settings.HardMarginX / 10 * 2.54F, Me.nudMarginTop.Value - _settings.HardMarginY / 10 * 2.54F)
 			Me.tbxPics.Text = CommonMethods.CalcPics(_r.Size, Me.Settings.PhotoSize, _p, Me.nudExtraSpace.Value,
 													 Me.nudPeriodSpaceX.Value, Me.nudPeriodSpaceY.Value, _settings.Landscape)
