@@ -421,7 +421,11 @@ Public Class MainCanvas
         g.MeasureString(str, fnt, 300, sf)
         If bsh Is Nothing Then bsh = Brushes.Red
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
-        g.DrawString(str, fnt, bsh, x + 1.0F, y + 1.0F, sf)
+        ' libgdiplus (Mono) places text in device pixels whatever PageUnit says; as a path the stamp
+        ' lands on its photo. DrawImage draws in mm, so the font's points are turned into mm.
+        Dim gp As New Drawing2D.GraphicsPath()
+        gp.AddString(str, fnt.FontFamily, fnt.Style, fnt.SizeInPoints / 72.0F * 25.4F, New PointF(x + 1.0F, y + 1.0F), sf)
+        g.FillPath(bsh, gp)
         fnt.Dispose()
     End Sub
     Protected Sub DrawString_blue(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal str As String)
