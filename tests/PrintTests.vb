@@ -48,11 +48,14 @@ Public Class PrintTests
                    Assert.Equal("PDF A4 42", counts)
                    Assert.Equal(0, boxes)
                    Dim pdf = NewPdf(folder, before)
-                   Using page = Render(pdf)
+                   Try
                        ' 10 photos from the third slot on, each stamped in red.
-                       Assert.Equal("..RRRR/RRRR../......", Slots(page, 100 / 25.4F, 6, 3))
-                   End Using
-                   File.Delete(pdf)
+                       Using page = Render(pdf)
+                           Assert.Equal("..RRRR/RRRR../......", Slots(page, 100 / 25.4F, 6, 3))
+                       End Using
+                   Finally
+                       File.Delete(pdf)
+                   End Try
                    Ui.Answer(AddressOf form.Close, DialogResult.Yes)
                End Sub)
     End Sub
