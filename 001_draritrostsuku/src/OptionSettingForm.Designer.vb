@@ -446,7 +446,6 @@ Partial Class OptionSettingForm
         nudQuality.Size = New Size(57, 23)
         nudQuality.TabIndex = 3
         nudQuality.TextAlign = HorizontalAlignment.Right
-        nudQuality.Value = New Decimal(New Integer() {95, 0, 0, 0})
         ' 
         ' Label26
         ' 
@@ -479,6 +478,7 @@ Partial Class OptionSettingForm
         tkbQuality.TabIndex = 2
         tkbQuality.TickFrequency = 5
         tkbQuality.Value = 95
+        nudQuality.Value = New Decimal(New Integer() {95, 0, 0, 0})
         ' 
         ' GroupBox3
         ' 
