@@ -29,17 +29,6 @@ Public Class CanvasTests
         Return c.GetPhotoBoxData().Rect
     End Function
 
-    ''' <summary>A JPEG with an EXIF APP1 segment written by hand: DateTimeOriginal 2021:03:04 05:06:07.</summary>
-    Private Shared Function ExifPhoto() As String
-        Dim path = Ui.MakePhoto(200, 300), jpg = IO.File.ReadAllBytes(path)
-        ' TIFF header; IFD0 holding the Exif IFD pointer (26); Exif IFD holding tag 0x9003 (ASCII, 20 bytes at 44).
-        Dim tiff = New Byte() {&H49, &H49, &H2A, 0, 8, 0, 0, 0, 1, 0, &H69, &H87, 4, 0, 1, 0, 0, 0, 26, 0, 0, 0, 0, 0, 0, 0,
-                               1, 0, 3, &H90, 2, 0, 20, 0, 0, 0, 44, 0, 0, 0, 0, 0, 0, 0}.Concat(Text.Encoding.ASCII.GetBytes("2021:03:04 05:06:07" & ChrW(0)))
-        Dim app1 = New Byte() {&HFF, &HE1, 0, CByte(tiff.Count + 8)}.Concat(Text.Encoding.ASCII.GetBytes("Exif" & ChrW(0) & ChrW(0))).Concat(tiff)
-        IO.File.WriteAllBytes(path, jpg.Take(2).Concat(app1).Concat(jpg.Skip(2)).ToArray())
-        Return path
-    End Function
-
     Private Shared Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) All(x)).Concat({c})
     End Function
@@ -63,7 +52,7 @@ Public Class CanvasTests
     Public Sub OpenPhotosNamesTabsSetsBoxWithPhotoRatioAndReadsTakenDate()
         Ui.Run(Sub()
                    Dim form = Ui.StartMainForm()
-                   Dim photo = Ui.MakePhoto(600, 800), exif = ExifPhoto(), bad = IO.Path.GetTempFileName()
+                   Dim photo = Ui.MakePhoto(600, 800), exif = Ui.MakePhoto(200, 300, True), bad = IO.Path.GetTempFileName()
                    ChooseFile(Sub() form.tmiFileOpen.PerformClick(), photo)
                    Dim c = Ui.Canvas(form), r = Box(c)
                    Assert.Equal(IO.Path.GetFileNameWithoutExtension(photo), form.TabControl.SelectedTab.Text)

@@ -149,12 +149,12 @@ Public Class DialogAndSaveTests
                End Sub)
     End Sub
 
-    ''' <summary>Main window with photo.jpg (600 x 800) open in a folder of its own, L paper (127 x 89 mm) as is.</summary>
+    ''' <summary>Main window with photo.jpg (600 x 800, with EXIF) open in a folder of its own, L paper (127 x 89 mm) as is.</summary>
     Private Shared Function OpenPhoto() As MainForm
         Dim form = Ui.StartMainForm()
         ' Mono's save dialog lists the photo's folder; a small folder lets it close at once.
         Dim photo = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName, "photo.jpg")
-        IO.File.Move(Ui.MakePhoto(600, 800), photo)
+        IO.File.Move(Ui.MakePhoto(600, 800, True), photo)
         form.FileOpen({photo})
         Ui.Canvas(form).Settings.PrintSizeSet = New SizeSet("L", 89, 127)
         Ui.Canvas(form).Settings.PrintDirection = False

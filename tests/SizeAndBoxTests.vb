@@ -116,7 +116,7 @@ Public Class SizeAndBoxTests
             ' As My.Application does; Mono's ListView lays out groups only with visual styles.
             Application.EnableVisualStyles()
             Dim form = Ui.StartMainForm()
-            form.FileOpen({Ui.MakePhoto(600, 800)})
+            form.FileOpen({Ui.MakePhoto(600, 800, True)})
             Dim canvas = Ui.Canvas(form)
             ' Move the default box, so that the restored one can only come from the box.
             Dim r0 = canvas.GetPhotoBoxData().Rect

@@ -91,14 +91,25 @@ Friend Module Ui
         Return DirectCast(form.TabControl.SelectedTab.Controls(0), MainCanvas)
     End Function
 
-    ''' <summary>Writes a grey JPEG of the given size with a darker face-like ellipse in it.</summary>
-    Function MakePhoto(width As Integer, height As Integer) As String
+    ''' <summary>
+    ''' Writes a grey JPEG of the given size with a darker face-like ellipse in it; with exif, as a
+    ''' camera would, an EXIF APP1 segment written by hand: DateTimeOriginal 2021:03:04 05:06:07.
+    ''' </summary>
+    Function MakePhoto(width As Integer, height As Integer, Optional exif As Boolean = False) As String
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "stsuku_" & Guid.NewGuid().ToString("N") & ".jpg")
         Using bmp As New Bitmap(width, height), g = Graphics.FromImage(bmp)
             g.Clear(Color.LightGray)
             g.FillEllipse(Brushes.SaddleBrown, width \ 3, height \ 5, width \ 3, height \ 2)
             bmp.Save(path, Imaging.ImageFormat.Jpeg)
         End Using
+        If exif Then
+            Dim jpg = IO.File.ReadAllBytes(path)
+            ' TIFF header; IFD0 holding the Exif IFD pointer (26); Exif IFD holding tag 0x9003 (ASCII, 20 bytes at 44).
+            Dim tiff = New Byte() {&H49, &H49, &H2A, 0, 8, 0, 0, 0, 1, 0, &H69, &H87, 4, 0, 1, 0, 0, 0, 26, 0, 0, 0, 0, 0, 0, 0,
+                                   1, 0, 3, &H90, 2, 0, 20, 0, 0, 0, 44, 0, 0, 0, 0, 0, 0, 0}.Concat(Text.Encoding.ASCII.GetBytes("2021:03:04 05:06:07" & ChrW(0)))
+            Dim app1 = New Byte() {&HFF, &HE1, 0, CByte(tiff.Count + 8)}.Concat(Text.Encoding.ASCII.GetBytes("Exif" & ChrW(0) & ChrW(0))).Concat(tiff)
+            IO.File.WriteAllBytes(path, jpg.Take(2).Concat(app1).Concat(jpg.Skip(2)).ToArray())
+        End If
         Return path
     End Function
 End Module

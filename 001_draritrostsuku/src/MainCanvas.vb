@@ -158,7 +158,12 @@ Public Class MainCanvas
             If Not IsNothing(PropertyItems) Then
                 For Each item As PropertyItem In PropertyItems
                     If item.Id <> 20507 Then
-                        nbmp.SetPropertyItem(item)
+                        ' libgdiplus (Mono) sets no property item on a bitmap it made itself; the image is then
+                        ' written without it.
+                        Try
+                            nbmp.SetPropertyItem(item)
+                        Catch ex As NotSupportedException
+                        End Try
                     End If
                 Next
             End If

@@ -100,7 +100,12 @@ Partial Public Class MainForm
                     For Each pi In canvas.PropertyItems
                         ' Every property item except the one with this Id is copied to the output.
                         If pi.Id <> 20507 Then
-                            bmp.SetPropertyItem(pi)
+                            ' libgdiplus (Mono) sets no property item on a bitmap it made itself; the image is then
+                            ' written without it.
+                            Try
+                                bmp.SetPropertyItem(pi)
+                            Catch ex As NotSupportedException
+                            End Try
                         End If
                     Next
                 End If
@@ -152,7 +157,12 @@ Partial Public Class MainForm
                 If Not IsNothing(canvas.PropertyItems) AndAlso My.Settings.CopyExif = True Then
                     For Each pi In canvas.PropertyItems
                         If pi.Id <> 20507 Then
-                            bmp.SetPropertyItem(pi)
+                            ' libgdiplus (Mono) sets no property item on a bitmap it made itself; the image is then
+                            ' written without it.
+                            Try
+                                bmp.SetPropertyItem(pi)
+                            Catch ex As NotSupportedException
+                            End Try
                         End If
                     Next
                 End If
