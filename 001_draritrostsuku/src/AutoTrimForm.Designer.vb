@@ -86,7 +86,6 @@ Partial Class AutoTrimForm
         Me.nudTop.Name = "nudTop"
         Me.nudTop.Size = New System.Drawing.Size(82, 34)
         Me.nudTop.TabIndex = 3
-        Me.nudTop.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudTop, "頭の上のスペース")
         Me.nudTop.Value = New Decimal(New Integer() {13, 0, 0, 0})
         '
@@ -98,7 +97,6 @@ Partial Class AutoTrimForm
         Me.nudFace.Name = "nudFace"
         Me.nudFace.Size = New System.Drawing.Size(82, 34)
         Me.nudFace.TabIndex = 6
-        Me.nudFace.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudFace, "頭の大きさ")
         Me.nudFace.Value = New Decimal(New Integer() {60, 0, 0, 0})
         '

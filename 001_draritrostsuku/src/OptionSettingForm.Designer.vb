@@ -340,7 +340,6 @@ Partial Class OptionSettingForm
         nudDpi.Name = "nudDpi"
         nudDpi.Size = New Size(63, 23)
         nudDpi.TabIndex = 5
-        nudDpi.TextAlign = HorizontalAlignment.Right
         nudDpi.Value = New Decimal(New Integer() {600, 0, 0, 0})
         ' 
         ' Label3
@@ -385,7 +384,6 @@ Partial Class OptionSettingForm
         nudFixedSize.Name = "nudFixedSize"
         nudFixedSize.Size = New Size(76, 23)
         nudFixedSize.TabIndex = 6
-        nudFixedSize.TextAlign = HorizontalAlignment.Right
         nudFixedSize.Value = New Decimal(New Integer() {3000, 0, 0, 0})
         ' 
         ' Label29
@@ -445,7 +443,6 @@ Partial Class OptionSettingForm
         nudQuality.Name = "nudQuality"
         nudQuality.Size = New Size(57, 23)
         nudQuality.TabIndex = 3
-        nudQuality.TextAlign = HorizontalAlignment.Right
         ' 
         ' Label26
         ' 

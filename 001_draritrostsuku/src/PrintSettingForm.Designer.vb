@@ -391,7 +391,6 @@ Partial Class PrintSettingForm
         Me.nudPeriodSpaceY.Name = "nudPeriodSpaceY"
         Me.nudPeriodSpaceY.Size = New System.Drawing.Size(47, 23)
         Me.nudPeriodSpaceY.TabIndex = 18
-        Me.nudPeriodSpaceY.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudPeriodSpaceY, "縦方向の写真と写真の間隔を設定します。")
         Me.nudPeriodSpaceY.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -402,7 +401,6 @@ Partial Class PrintSettingForm
         Me.nudPeriodSpaceX.Name = "nudPeriodSpaceX"
         Me.nudPeriodSpaceX.Size = New System.Drawing.Size(47, 23)
         Me.nudPeriodSpaceX.TabIndex = 17
-        Me.nudPeriodSpaceX.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudPeriodSpaceX, "横方向の写真と写真の間隔を設定します。")
         Me.nudPeriodSpaceX.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -413,7 +411,6 @@ Partial Class PrintSettingForm
         Me.nudMarginTop.Name = "nudMarginTop"
         Me.nudMarginTop.Size = New System.Drawing.Size(47, 23)
         Me.nudMarginTop.TabIndex = 14
-        Me.nudMarginTop.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudMarginTop, "用紙の上端から、証明写真までの間隔を設定します。")
         Me.nudMarginTop.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -424,7 +421,6 @@ Partial Class PrintSettingForm
         Me.nudMarginLeft.Name = "nudMarginLeft"
         Me.nudMarginLeft.Size = New System.Drawing.Size(47, 23)
         Me.nudMarginLeft.TabIndex = 14
-        Me.nudMarginLeft.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudMarginLeft, "用紙の左端から、証明写真までの間隔を設定します。")
         Me.nudMarginLeft.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -603,7 +599,6 @@ Partial Class PrintSettingForm
         Me.nudDrawStringMargin.Name = "nudDrawStringMargin"
         Me.nudDrawStringMargin.Size = New System.Drawing.Size(47, 23)
         Me.nudDrawStringMargin.TabIndex = 24
-        Me.nudDrawStringMargin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudDrawStringMargin.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label26
@@ -632,7 +627,6 @@ Partial Class PrintSettingForm
         Me.nudDrawStringSize.Name = "nudDrawStringSize"
         Me.nudDrawStringSize.Size = New System.Drawing.Size(47, 23)
         Me.nudDrawStringSize.TabIndex = 21
-        Me.nudDrawStringSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudDrawStringSize.Value = New Decimal(New Integer() {10, 0, 0, 0})
         '
         'chkDrawFileName
@@ -662,7 +656,6 @@ Partial Class PrintSettingForm
         Me.nudOffset.Name = "nudOffset"
         Me.nudOffset.Size = New System.Drawing.Size(47, 23)
         Me.nudOffset.TabIndex = 16
-        Me.nudOffset.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudOffset, "指定した枚数分、印刷を行わないように設定できます")
         Me.nudOffset.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -702,7 +695,6 @@ Partial Class PrintSettingForm
         Me.nudExtraSpace.Name = "nudExtraSpace"
         Me.nudExtraSpace.Size = New System.Drawing.Size(47, 23)
         Me.nudExtraSpace.TabIndex = 2
-        Me.nudExtraSpace.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudExtraSpace, "写真周りに余裕を持たせることができます。")
         Me.nudExtraSpace.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '

@@ -49,7 +49,6 @@ Partial Class Setting2Form
         Me.nudExtraPercentage.Name = "nudExtraPercentage"
         Me.nudExtraPercentage.Size = New System.Drawing.Size(60, 23)
         Me.nudExtraPercentage.TabIndex = 0
-        Me.nudExtraPercentage.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label3
         '

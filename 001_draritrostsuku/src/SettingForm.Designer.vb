@@ -490,7 +490,6 @@ Partial Class SettingForm
         Me.nudDrawStringMargin.Name = "nudDrawStringMargin"
         Me.nudDrawStringMargin.Size = New System.Drawing.Size(47, 23)
         Me.nudDrawStringMargin.TabIndex = 30
-        Me.nudDrawStringMargin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudDrawStringMargin.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label26
@@ -519,7 +518,6 @@ Partial Class SettingForm
         Me.nudDrawStringSize.Name = "nudDrawStringSize"
         Me.nudDrawStringSize.Size = New System.Drawing.Size(47, 23)
         Me.nudDrawStringSize.TabIndex = 27
-        Me.nudDrawStringSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudDrawStringSize.Value = New Decimal(New Integer() {10, 0, 0, 0})
         '
         'chkDrawFileName
@@ -542,7 +540,6 @@ Partial Class SettingForm
         Me.nudMarginTop.Name = "nudMarginTop"
         Me.nudMarginTop.Size = New System.Drawing.Size(47, 23)
         Me.nudMarginTop.TabIndex = 18
-        Me.nudMarginTop.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudMarginTop, "用紙の上端から、証明写真までの間隔を設定します。")
         Me.nudMarginTop.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -554,7 +551,6 @@ Partial Class SettingForm
         Me.nudMarginLeft.Name = "nudMarginLeft"
         Me.nudMarginLeft.Size = New System.Drawing.Size(47, 23)
         Me.nudMarginLeft.TabIndex = 19
-        Me.nudMarginLeft.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudMarginLeft, "用紙の左端から、証明写真までの間隔を設定します。")
         Me.nudMarginLeft.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -636,7 +632,6 @@ Partial Class SettingForm
         Me.nudPeriodSpaceY.Name = "nudPeriodSpaceY"
         Me.nudPeriodSpaceY.Size = New System.Drawing.Size(47, 23)
         Me.nudPeriodSpaceY.TabIndex = 15
-        Me.nudPeriodSpaceY.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudPeriodSpaceY, "写真と写真の間隔を設定できます。")
         Me.nudPeriodSpaceY.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -690,7 +685,6 @@ Partial Class SettingForm
         Me.nudExtraSpace.Name = "nudExtraSpace"
         Me.nudExtraSpace.Size = New System.Drawing.Size(39, 23)
         Me.nudExtraSpace.TabIndex = 2
-        Me.nudExtraSpace.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudExtraSpace, "写真周りに余裕を持たせることができます。")
         Me.nudExtraSpace.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -734,7 +728,6 @@ Partial Class SettingForm
         Me.nudPeriodSpaceX.Name = "nudPeriodSpaceX"
         Me.nudPeriodSpaceX.Size = New System.Drawing.Size(47, 23)
         Me.nudPeriodSpaceX.TabIndex = 1
-        Me.nudPeriodSpaceX.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ToolTip1.SetToolTip(Me.nudPeriodSpaceX, "写真と写真の間隔を設定できます。")
         Me.nudPeriodSpaceX.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '

@@ -124,7 +124,6 @@ Partial Class SizeAddForm
         nudWidth.Name = "nudWidth"
         nudWidth.Size = New Drawing.Size(91, 34)
         nudWidth.TabIndex = 2
-        nudWidth.TextAlign = HorizontalAlignment.Right
         nudWidth.Value = New Decimal(New Integer() {30, 0, 0, 0})
         ' 
         ' nudHeight
@@ -136,7 +135,6 @@ Partial Class SizeAddForm
         nudHeight.Name = "nudHeight"
         nudHeight.Size = New Drawing.Size(91, 34)
         nudHeight.TabIndex = 1
-        nudHeight.TextAlign = HorizontalAlignment.Right
         nudHeight.Value = New Decimal(New Integer() {40, 0, 0, 0})
         ' 
         ' txtName

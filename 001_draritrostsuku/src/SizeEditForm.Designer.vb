@@ -99,7 +99,6 @@ Partial Class SizeEditForm
         Me.nudWidth.Name = "nudWidth"
         Me.nudWidth.Size = New System.Drawing.Size(52, 23)
         Me.nudWidth.TabIndex = 2
-        Me.nudWidth.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudWidth.Value = New Decimal(New Integer() {30, 0, 0, 0})
         '
         'nudHeight
@@ -110,7 +109,6 @@ Partial Class SizeEditForm
         Me.nudHeight.Name = "nudHeight"
         Me.nudHeight.Size = New System.Drawing.Size(52, 23)
         Me.nudHeight.TabIndex = 1
-        Me.nudHeight.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudHeight.Value = New Decimal(New Integer() {40, 0, 0, 0})
         '
         'txtName

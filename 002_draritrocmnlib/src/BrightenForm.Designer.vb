@@ -138,7 +138,6 @@ Partial Class BrightenForm
         Me.nudBrightness.Name = "nudBrightness"
         Me.nudBrightness.Size = New System.Drawing.Size(55, 23)
         Me.nudBrightness.TabIndex = 4
-        Me.nudBrightness.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'nudContrast
         '
@@ -149,7 +148,6 @@ Partial Class BrightenForm
         Me.nudContrast.Name = "nudContrast"
         Me.nudContrast.Size = New System.Drawing.Size(55, 23)
         Me.nudContrast.TabIndex = 4
-        Me.nudContrast.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Button2
         '

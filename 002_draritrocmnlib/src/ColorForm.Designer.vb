@@ -143,7 +143,6 @@ Partial Class ColorForm
         Me.nudRed.Name = "nudRed"
         Me.nudRed.Size = New System.Drawing.Size(55, 23)
         Me.nudRed.TabIndex = 4
-        Me.nudRed.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'nudGreen
         '
@@ -154,7 +153,6 @@ Partial Class ColorForm
         Me.nudGreen.Name = "nudGreen"
         Me.nudGreen.Size = New System.Drawing.Size(55, 23)
         Me.nudGreen.TabIndex = 4
-        Me.nudGreen.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Button2
         '
@@ -199,7 +197,6 @@ Partial Class ColorForm
         Me.nudBlue.Name = "nudBlue"
         Me.nudBlue.Size = New System.Drawing.Size(55, 23)
         Me.nudBlue.TabIndex = 4
-        Me.nudBlue.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Button1
         '
