@@ -194,7 +194,7 @@ Public Class DialogAndSaveTests
     ''' Like Ui.Answer, but each modal box the action opens goes to the next handler, which works
     ''' and closes it. Returns the boxes' titles.
     ''' </summary>
-    Private Shared Function Answer(action As Action, ParamArray handlers() As Action(Of Form)) As List(Of String)
+    Friend Shared Function Answer(action As Action, ParamArray handlers() As Action(Of Form)) As List(Of String)
         Dim shown As New List(Of String)
         Dim before = Application.OpenForms.Cast(Of Form).ToList()
         ' Mono keeps a reshown form's old DialogResult, so a box counts as answered until it hides.
