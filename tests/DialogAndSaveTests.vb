@@ -132,6 +132,30 @@ Public Class DialogAndSaveTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SizeLabelIsDrawnInMillimetresAlongTheBottomAndRightEdges()
+        Run(Sub()
+                Dim form = OpenPhoto()
+                S.DPI = 100
+                S.FixedSizeFlag = False
+                S.DrawPhotoSize = True
+                S.DrawFileName = False
+                S.DrawStringSize = 10
+                S.DrawStringMargin = 1
+                Ui.Canvas(form).Settings.PrintPics = 1
+                Ui.Canvas(form).Settings.PrintPics2 = 0
+                ' L paper at 100 dpi is 500 x 350 px (4 px a mm); one photo sits at the top left.
+                ' Libgdiplus took the label's mm as pixels: it was hidden under the photo.
+                Dim dark = Function(bmp As Bitmap, x0 As Integer, y0 As Integer, x1 As Integer, y1 As Integer) Enumerable.Range(x0, x1 - x0).Any(Function(x) Enumerable.Range(y0, y1 - y0).Any(Function(y) bmp.GetPixel(x, y).R < 160))
+                Using bmp = Output(form)
+                    Assert.True(dark(bmp, 250, 320, 480, 347), "no label along the bottom edge")
+                    Assert.True(dark(bmp, 470, 5, 497, 150), "no label down the right edge")
+                    Assert.False(dark(bmp, 0, 347, 500, 350) OrElse dark(bmp, 497, 0, 500, 350), "label within the 1 mm margin")
+                End Using
+                Done(form)
+            End Sub)
+    End Sub
+
     ''' <summary>Runs body on the UI thread, then puts back every My.Settings value and the default settings file.</summary>
     Private Shared Sub Run(body As Action)
         Ui.Run(Sub()

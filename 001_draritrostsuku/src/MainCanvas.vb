@@ -460,17 +460,20 @@ Public Class MainCanvas
         Dim sf As StringFormat = New StringFormat()
         Dim sz As SizeF
         Dim bsh As Brush = Brushes.DimGray
+        ' As in DrawString, the text is a path in mm (libgdiplus takes text positions and sizes as
+        ' pixels whatever PageUnit says); sz is its drawn size and each label is moved, by a
+        ' matrix, so that its drawn top-left corner lands on the point.
+        Dim gp As New Drawing2D.GraphicsPath(), b As RectangleF
 
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
 
-        sz = g.MeasureString(strMessage, fnt, 300, sf)
+        gp.AddString(strMessage, fnt.FontFamily, fnt.Style, fnt.SizeInPoints / 72.0F * 25.4F, New PointF(0.0F, 0.0F), sf) : b = gp.GetBounds() : sz = b.Size
         ' Moving left by a further sz.Height keeps the horizontal label clear of the vertical one.
-        g.DrawString(strMessage, fnt, bsh, x - sz.Width - sz.Height - dblmgin, y - sz.Height - dblmgin, sf)
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, x - sz.Width - sz.Height - dblmgin - b.X, y - sz.Height - dblmgin - b.Y)) : g.FillPath(bsh, gp)
 
-        sf.FormatFlags = StringFormatFlags.DirectionVertical
-
-        sz = g.MeasureString(strMessage, fnt, 300, sf)
-        g.DrawString(strMessage, fnt, bsh, x - sz.Width - dblmgin, 0.0F + dblmgin, sf)
+        ' Turned 90° clockwise to read downwards (libgdiplus ignores DirectionVertical in a path).
+        gp.Transform(New Drawing2D.Matrix(0, 1, -1, 0, 0, 0)) : b = gp.GetBounds() : sz = b.Size
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, x - sz.Width - dblmgin - b.X, 0.0F + dblmgin - b.Y)) : g.FillPath(bsh, gp)
 
         fnt.Dispose()
     End Sub
@@ -491,12 +494,14 @@ Public Class MainCanvas
         Dim sf As StringFormat = New StringFormat()
         Dim sz As SizeF
         Dim bsh As Brush = Brushes.DimGray
+        ' A path in mm moved to each corner, as in DrawString2.
+        Dim gp As New Drawing2D.GraphicsPath(), b As RectangleF
 
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
 
-        sz = g.MeasureString(str, fnt, 300, sf)
-        g.DrawString(str, fnt, bsh, left + dblmgin, top + dblmgin, sf)
-        g.DrawString(str, fnt, bsh, right - sz.Width - dblmgin, bottom - sz.Height - dblmgin, sf)
+        gp.AddString(str, fnt.FontFamily, fnt.Style, fnt.SizeInPoints / 72.0F * 25.4F, New PointF(0.0F, 0.0F), sf) : b = gp.GetBounds() : sz = b.Size
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, left + dblmgin - b.X, top + dblmgin - b.Y)) : g.FillPath(bsh, gp) : b = gp.GetBounds()
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, right - sz.Width - dblmgin - b.X, bottom - sz.Height - dblmgin - b.Y)) : g.FillPath(bsh, gp)
 
         fnt.Dispose()
 
