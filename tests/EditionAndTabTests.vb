@@ -34,6 +34,8 @@ Public Class EditionAndTabTests
                     f.btnOK.PerformClick()
                 End Sub)
                 Assert.Equal("2L", Ui.Canvas(form).Settings.PrintSizeSet.Name)
+                ' The double-print size comes from a list on a tab page never shown.
+                Assert.Equal("履歴書", Ui.Canvas(form).Settings.PhotoSizeSet2?.Name)
                 form.Close()
                 ' The next start's tab reads the saved default.
                 Dim again = Ui.StartMainForm()

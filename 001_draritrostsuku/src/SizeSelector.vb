@@ -70,6 +70,9 @@ Public Class SizeSelector
     End Sub
 
     Public Sub LoadSizeSet(Optional ByVal Name As String = "")
+        ' Mono's ListView sorts and keeps a selection only once it has a handle, which a list on a
+        ' tab page not shown yet lacks.
+        Dim handle As IntPtr = ListView1.Handle
         Dim SizeSetCollection As SizeSetCollection
         ' Mode chooses which stored collection is loaded, so set it before calling this.
         If Mode = SizeSetEnum.PhotoSize Then
