@@ -265,6 +265,30 @@ Public Class CommonMethods
 
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' Copies one property item (EXIF) onto bmp. libgdiplus (Mono) sets no property item on a bitmap
+    ''' it made itself; the image is then written without it.
+    ''' </summary>
+    Public Shared Sub SetPropertyItem(ByVal bmp As Bitmap, ByVal item As PropertyItem)
+        Try
+            bmp.SetPropertyItem(item)
+        Catch ex As NotSupportedException
+        End Try
+    End Sub
+#End Region
+
+#Region "印刷"
+    ''' <summary>
+    ''' The printable area in hundredths of an inch. Mono reports it empty; the whole paper is the
+    ''' area then.
+    ''' </summary>
+    Public Shared Function GetPrintableArea(ByVal pageSettings As Printing.PageSettings) As RectangleF
+        If pageSettings.PrintableArea.IsEmpty Then
+            Return New RectangleF(0, 0, pageSettings.PaperSize.Width, pageSettings.PaperSize.Height)
+        End If
+        Return pageSettings.PrintableArea
+    End Function
 #End Region
 
 #Region "計算High"

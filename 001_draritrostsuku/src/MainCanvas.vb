@@ -158,12 +158,7 @@ Public Class MainCanvas
             If Not IsNothing(PropertyItems) Then
                 For Each item As PropertyItem In PropertyItems
                     If item.Id <> 20507 Then
-                        ' libgdiplus (Mono) sets no property item on a bitmap it made itself; the image is then
-                        ' written without it.
-                        Try
-                            nbmp.SetPropertyItem(item)
-                        Catch ex As NotSupportedException
-                        End Try
+                        CommonMethods.SetPropertyItem(nbmp, item)
                     End If
                 Next
             End If

@@ -100,12 +100,7 @@ Partial Public Class MainForm
                     For Each pi In canvas.PropertyItems
                         ' Every property item except the one with this Id is copied to the output.
                         If pi.Id <> 20507 Then
-                            ' libgdiplus (Mono) sets no property item on a bitmap it made itself; the image is then
-                            ' written without it.
-                            Try
-                                bmp.SetPropertyItem(pi)
-                            Catch ex As NotSupportedException
-                            End Try
+                            CommonMethods.SetPropertyItem(bmp, pi)
                         End If
                     Next
                 End If
@@ -157,12 +152,7 @@ Partial Public Class MainForm
                 If Not IsNothing(canvas.PropertyItems) AndAlso My.Settings.CopyExif = True Then
                     For Each pi In canvas.PropertyItems
                         If pi.Id <> 20507 Then
-                            ' libgdiplus (Mono) sets no property item on a bitmap it made itself; the image is then
-                            ' written without it.
-                            Try
-                                bmp.SetPropertyItem(pi)
-                            Catch ex As NotSupportedException
-                            End Try
+                            CommonMethods.SetPropertyItem(bmp, pi)
                         End If
                     Next
                 End If
@@ -350,8 +340,7 @@ Partial Public Class MainForm
 
         Try
             Dim ppvs As PageSettings = Me.PrintDocument1.DefaultPageSettings
-            ' Mono reports an empty PrintableArea; the whole paper is the area then.
-            Dim area As RectangleF = If(ppvs.PrintableArea.IsEmpty, New RectangleF(0, 0, ppvs.PaperSize.Width, ppvs.PaperSize.Height), ppvs.PrintableArea)
+            Dim area As RectangleF = CommonMethods.GetPrintableArea(ppvs)
 
             Dim rtf As RectangleF
 

@@ -205,8 +205,7 @@ Public Class PrintSettingForm
 			Dim _settings As PageSettings = PrintDocument.DefaultPageSettings
 			' PrintableArea is in hundredths of an inch, so /10*2.54 gives millimetres. For
 			' example, 800 becomes 80 * 2.54 = 203.2 mm.
-			' Mono reports an empty PrintableArea; the whole paper is the area then.
-			Dim _area As RectangleF = If(_settings.PrintableArea.IsEmpty, New RectangleF(0, 0, _settings.PaperSize.Width, _settings.PaperSize.Height), _settings.PrintableArea)
+			Dim _area As RectangleF = CommonMethods.GetPrintableArea(_settings)
 			Dim _r As New RectangleF(0, 0, _area.Width / 10 * 2.54F, _area.Height / 10 * 2.54F)
 			' The user margin counts from the paper edge, but the layout starts at the printable
 			' area. The hard margin is therefore subtracted: a 10 mm margin with HardMarginX 25
@@ -224,8 +223,7 @@ Public Class PrintSettingForm
 		If flgLoad OrElse ignoreFlg Then
 			Me.Cursor = Cursors.AppStarting
 			Dim _settings As PageSettings = PrintDocument.DefaultPageSettings
-			' Mono reports an empty PrintableArea; the whole paper is the area then.
-			Dim _area As RectangleF = If(_settings.PrintableArea.IsEmpty, New RectangleF(0, 0, _settings.PaperSize.Width, _settings.PaperSize.Height), _settings.PrintableArea)
+			Dim _area As RectangleF = CommonMethods.GetPrintableArea(_settings)
 			Dim _r As New RectangleF(0, 0, _area.Width / 10 * 2.54F, _area.Height / 10 * 2.54F)
 			Dim _p As New PointF(Me.nudMarginLeft.Value - _settings.HardMarginX / 10 * 2.54F, Me.nudMarginTop.Value - _settings.HardMarginY / 10 * 2.54F)
 			Me.tbxPics.Text = CommonMethods.CalcPics(_r.Size, Me.Settings.PhotoSize, _p, Me.nudExtraSpace.Value,
