@@ -35,17 +35,10 @@ Public Class CanvasTests
 
     ''' <summary>Runs action, types path into the file dialog it opens and clicks Open.</summary>
     Private Shared Sub ChooseFile(action As Action, path As String)
-        Dim t As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
-                               If d Is Nothing Then Return
-                               t.Stop()
-                               All(d).OfType(Of ComboBox).First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                               All(d).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                           End Sub
-        t.Start()
-        action()
-        t.Dispose()
+        Ui.Answer(action, Sub(d)
+                              All(d).OfType(Of ComboBox).First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                              All(d).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                          End Sub)
     End Sub
 
     <Fact>

@@ -22,13 +22,13 @@ Public Class CorrectionTests
                    check(form.セピア化ToolStripMenuItem, 111, 99, 77)
                    check(form.ネガポジ変換ToolStripMenuItem, 116, 186, 236)
                    ' The dialogs apply on OK only.
-                   DialogAndSaveTests.Answer(Sub() form.明度コントラストToolStripMenuItem.PerformClick(),
+                   Ui.Answer(Sub() form.明度コントラストToolStripMenuItem.PerformClick(),
                                              Sub(f)
                                                  DirectCast(f, BrightenForm).nudBrightness.Value = 51
                                                  f.DialogResult = DialogResult.OK
                                              End Sub)
                    Assert.InRange(face().G - org.G, 45, 57)
-                   DialogAndSaveTests.Answer(Sub() form.色調補正ToolStripMenuItem.PerformClick(),
+                   Ui.Answer(Sub() form.色調補正ToolStripMenuItem.PerformClick(),
                                              Sub(f)
                                                  DirectCast(f, ColorForm).nudBlue.Value = 100
                                                  f.DialogResult = DialogResult.Cancel
@@ -46,7 +46,7 @@ Public Class CorrectionTests
         Ui.Run(Sub()
                    Dim form = Ui.StartMainForm()
                    Dim texts As String = Nothing
-                   DialogAndSaveTests.Answer(Sub() form.tmiVersion.PerformClick(),
+                   Ui.Answer(Sub() form.tmiVersion.PerformClick(),
                                              Sub(f)
                                                  texts = String.Join("|", f.Controls.Cast(Of Control).Select(Function(x) x.Text))
                                                  f.DialogResult = DialogResult.OK

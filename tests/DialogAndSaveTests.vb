@@ -29,7 +29,7 @@ Public Class DialogAndSaveTests
                 Dim form = Ui.StartMainForm()
                 Dim photo = Ui.MakePhoto(600, 800)
                 Dim chosen As String = Nothing
-                Answer(Sub() form.tmiEzSetting.PerformClick(),
+                Ui.Answer(Sub() form.tmiEzSetting.PerformClick(),
                        Sub(f)
                            GetType(EzSettingForm).GetField("_openFileName", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, photo)
                            Dim item = DirectCast(f, EzSettingForm).SizeSelector1.ListView1.Items.Cast(Of ListViewItem).First(Function(i) Not i.Selected)
@@ -82,7 +82,7 @@ Public Class DialogAndSaveTests
     Public Sub OptionSettingsAreStoredAndUsedBySavingAndTheCanvas()
         Run(Sub()
                 Dim form = OpenPhoto()
-                Answer(Sub() form.オプション設定ToolStripMenuItem.PerformClick(),
+                Ui.Answer(Sub() form.オプション設定ToolStripMenuItem.PerformClick(),
                        Sub(f)
                            Dim o = DirectCast(f, OptionSettingForm)
                            o.rdbNoMovingLimit.Checked = True
@@ -116,7 +116,7 @@ Public Class DialogAndSaveTests
                 Dim proposed As String = Nothing
                 Dim okSettings As Action(Of Form) = Sub(f) DirectCast(f, SettingForm).btnOK.PerformClick()
                 ' The first save fails and shows the error dialog; the settings dialog then comes back.
-                Dim titles = Answer(Sub() form.btnFileSave.PerformClick(),
+                Dim titles = Ui.Answer(Sub() form.btnFileSave.PerformClick(),
                                     okSettings, Sub(f) SaveAs(form, "/proc/x.jpg"), Sub(f) f.DialogResult = DialogResult.OK,
                                     okSettings, Sub(f)
                                                     proposed = form.SaveFileDialog1.FileName
@@ -213,33 +213,4 @@ Public Class DialogAndSaveTests
         Dim c = frm.GetImage.GetPixel(4, 4)
         Assert.True(Math.Abs(c.R - r) <= 2 AndAlso Math.Abs(c.G - g) <= 2 AndAlso Math.Abs(c.B - b) <= 2, c.ToString())
     End Sub
-
-    ''' <summary>
-    ''' Like Ui.Answer, but each modal box the action opens goes to the next handler, which works
-    ''' and closes it. Returns the boxes' titles.
-    ''' </summary>
-    Friend Shared Function Answer(action As Action, ParamArray handlers() As Action(Of Form)) As List(Of String)
-        Dim shown As New List(Of String)
-        Dim before = Application.OpenForms.Cast(Of Form).ToList()
-        ' Mono keeps a reshown form's old DialogResult, so a box counts as answered until it hides.
-        Dim answered As Form = Nothing
-        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f IsNot answered AndAlso Not before.Contains(f))
-                                   If box Is Nothing Then Return
-                                   answered = box
-                                   AddHandler box.VisibleChanged, Sub() If Not box.Visible Then answered = Nothing
-                                   shown.Add(box.Text)
-                                   ' A box beyond the expected ones is cancelled, so the count check below fails.
-                                   If shown.Count > handlers.Length Then box.DialogResult = DialogResult.Cancel Else handlers(shown.Count - 1)(box)
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
-        Assert.True(handlers.Length = shown.Count, String.Join(" / ", shown))
-        Return shown
-    End Function
 End Class

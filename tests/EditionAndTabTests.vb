@@ -17,7 +17,8 @@ Public Class EditionAndTabTests
             Without(DefaultsPath, Sub()
                 Dim form = Ui.StartMainForm()
                 Ui.Canvas(form).Settings = New Settings()  ' 履歴書 (30 × 40 mm)
-                WithDialog(Of SettingForm)(Sub() form.tmiSetting.PerformClick(), Sub(f)
+                Ui.Answer(Sub() form.tmiSetting.PerformClick(), Sub(box)
+                    Dim f = DirectCast(box, SettingForm)
                     f.nudMarginTop.Value = 1
                     f.nudMarginLeft.Value = 1
                     f.SizeSelector1.LoadSizeSet("L")
@@ -83,7 +84,8 @@ Public Class EditionAndTabTests
                 Assert.Equal("証明写真をつくろう！", again.Text)
                 Dim listed As String = Nothing
                 Dim boxes As New List(Of String)
-                WithDialog(Of GradeupForm)(Sub() again.tmiGradeup.PerformClick(), Sub(f)
+                Ui.Answer(Sub() again.tmiGradeup.PerformClick(), Sub(box)
+                    Dim f = DirectCast(box, GradeupForm)
                     listed = f.txtRegistedFunctions.Text
                     boxes.AddRange(Ui.Answer(Sub() f.btnAccept.PerformClick(), DialogResult.OK))
                     f.tbxCode.Text = "ABCDE"
@@ -167,30 +169,6 @@ Public Class EditionAndTabTests
                 Prefs.Scale = saved.Scale
             End Try
         End Sub)
-    End Sub
-
-    ''' <summary>Runs open and, once a dialog of type T shows, handle on it; a failure closes it.</summary>
-    Private Shared Sub WithDialog(Of T As Form)(open As Action, handle As Action(Of T))
-        Dim failure As Exception = Nothing
-        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-            If f Is Nothing Then Return
-            timer.Stop()
-            Try
-                handle(f)
-            Catch ex As Exception
-                failure = ex
-                f.Close()
-            End Try
-        End Sub
-        timer.Start()
-        Try
-            open()
-        Finally
-            timer.Dispose()
-        End Try
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
     ''' <summary>Runs action with the file removed, then puts back what was there.</summary>

@@ -3,25 +3,6 @@ Public Class SizeAndBoxTests
     Private Shared ReadOnly AppDir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "stsuku")
     Private Shared ReadOnly BoxDir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "stsuku")
 
-    ''' <summary>Runs action and hands the modal form it opens to handle, which closes it.</summary>
-    Private Shared Sub Modal(action As Action, handle As Action(Of Form))
-        Dim before = Application.OpenForms.Cast(Of Form).ToList()
-        Dim done = False
-        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-            Dim f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso Not before.Contains(x))
-            If f Is Nothing OrElse done Then Return
-            done = True
-            handle(f)
-        End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
-    End Sub
-
     Private Shared Sub DeleteAppFile(name As String)
         If IO.File.Exists(IO.Path.Combine(AppDir, name)) Then IO.File.Delete(IO.Path.Combine(AppDir, name))
     End Sub
@@ -31,15 +12,15 @@ Public Class SizeAndBoxTests
         Ui.Run(Sub()
             DeleteAppFile("PrintSize.xml")
             Dim form = Ui.StartMainForm()
-            Modal(Sub() form.tmiSetting.PerformClick(), Sub(f)
+            Ui.Answer(Sub() form.tmiSetting.PerformClick(), Sub(f)
                 Dim sel = DirectCast(f, SettingForm).SizeSelector1
-                Modal(Sub() sel.ToolStripMenuItem1.PerformClick(), Sub(a)
+                Ui.Answer(Sub() sel.ToolStripMenuItem1.PerformClick(), Sub(a)
                     Dim add = DirectCast(a, SizeAddForm)
                     add.txtName.Text = "A5" : add.nudHeight.Value = 210 : add.nudWidth.Value = 148
                     add.btnOK.PerformClick()
                 End Sub)
                 Assert.Equal("A5", sel.SelectedSizeSet.Name)
-                Modal(Sub() sel.編集ToolStripMenuItem.PerformClick(), Sub(e)
+                Ui.Answer(Sub() sel.編集ToolStripMenuItem.PerformClick(), Sub(e)
                     Dim edit = DirectCast(e, SizeEditForm)
                     Assert.Equal("A5", edit.txtName.Text)
                     edit.txtName.Text = "A5w" : edit.nudWidth.Value = 160
@@ -128,7 +109,7 @@ Public Class SizeAndBoxTests
             Dim r1 = canvas.GetPhotoBoxData().Rect
             Assert.NotEqual(r0, r1)
             Dim id = canvas.PhotoBoxData.ID, size = canvas.Settings.PhotoSizeSet.ToString()
-            Modal(Sub() form.tmiBoxSave.PerformClick(), Sub(f)
+            Ui.Answer(Sub() form.tmiBoxSave.PerformClick(), Sub(f)
                 Dim dlg = DirectCast(f, PhotoBoxAddForm)
                 dlg.txtName.Text = ""
                 Assert.Contains("名前を入力", Ui.Answer(Sub() dlg.btnOK.PerformClick(), DialogResult.OK).Single())
@@ -138,7 +119,7 @@ Public Class SizeAndBoxTests
             form.Close()
 
             form = Ui.StartMainForm()
-            Modal(Sub() form.tmiBoxOpen.PerformClick(), Sub(f)
+            Ui.Answer(Sub() form.tmiBoxOpen.PerformClick(), Sub(f)
                 Dim pf = DirectCast(f, PhotoBoxForm)
                 Assert.Equal(120, pf.ImageList1.Images(id).Width)
                 pf.rdbSize.Checked = True

@@ -64,6 +64,46 @@ Friend Module Ui
         Return shown
     End Function
 
+    ''' <summary>
+    ''' Runs action and hands each modal box it opens to the next handler, which works and closes it;
+    ''' a box beyond them is cancelled and fails the count check, and a handler that fails closes its
+    ''' box and fails the test. Returns the boxes' titles.
+    ''' </summary>
+    Function Answer(action As Action, ParamArray handlers() As Action(Of Form)) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim failure As Exception = Nothing
+        Dim before = Application.OpenForms.Cast(Of Form).ToList()
+        ' Mono keeps a reshown form's old DialogResult, so a box counts as answered until it hides.
+        Dim answered As Form = Nothing
+        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f IsNot answered AndAlso Not before.Contains(f))
+                                   If box Is Nothing Then Return
+                                   answered = box
+                                   AddHandler box.VisibleChanged, Sub() If Not box.Visible Then answered = Nothing
+                                   shown.Add(box.Text)
+                                   If shown.Count > handlers.Length Then
+                                       box.DialogResult = DialogResult.Cancel
+                                       Return
+                                   End If
+                                   Try
+                                       handlers(shown.Count - 1)(box)
+                                   Catch ex As Exception
+                                       failure = If(failure, ex)
+                                       box.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Assert.True(handlers.Length = shown.Count, String.Join(" / ", shown))
+        Return shown
+    End Function
+
     ''' <summary>Raises a protected On... event method of a control, as Windows Forms does.</summary>
     Sub Raise(target As Control, method As String, e As EventArgs)
         target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {e})
