@@ -36,6 +36,20 @@ Public Class CorrectionTests
                    Assert.InRange(face().G - org.G, 45, 57)
                    form.tmiUndo.PerformClick()
                    Assert.Equal(org, face())
+                   ' Darkening keeps black hair black; under libgdiplus it wrapped round to light grey.
+                   Dim hair = Function() c.Image.GetPixel(150, 60)
+                   Ui.Answer(Sub() form.明度コントラストToolStripMenuItem.PerformClick(),
+                                             Sub(f)
+                                                 DirectCast(f, BrightenForm).nudBrightness.Value = -51
+                                                 f.DialogResult = DialogResult.OK
+                                             End Sub)
+                   Assert.True(hair().R < 10, hair().ToString())
+                   Ui.Answer(Sub() form.色調補正ToolStripMenuItem.PerformClick(),
+                                             Sub(f)
+                                                 DirectCast(f, ColorForm).nudGreen.Value = -100
+                                                 f.DialogResult = DialogResult.OK
+                                             End Sub)
+                   Assert.True(hair().G = 0, hair().ToString())
                    Ui.Answer(Sub() form.Close(), DialogResult.Yes)
                    IO.File.Delete(photo)
                End Sub)

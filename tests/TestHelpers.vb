@@ -140,6 +140,7 @@ Friend Module Ui
         Using bmp As New Bitmap(width, height), g = Graphics.FromImage(bmp)
             g.Clear(Color.LightGray)
             g.FillEllipse(Brushes.SaddleBrown, width \ 3, height \ 5, width \ 3, height \ 2)
+            g.FillRectangle(Brushes.Black, width \ 3, height \ 10, width \ 3, height \ 10)   ' hair
             bmp.Save(path, Imaging.ImageFormat.Jpeg)
         End Using
         If exif Then

@@ -74,6 +74,8 @@ Public Class ColorForm
         Dim g As Graphics = Graphics.FromImage(resultImg)
         g.DrawImage(image, New Rectangle(0, 0, resultImg.Width, resultImg.Height), 0, 0, image.Width, image.Height, GraphicsUnit.Pixel, ia)
         g.Dispose()
+        ' libgdiplus (Mono) wraps a channel that falls below 0, where GDI+ stops it at 0.
+        ClampBelowZero(image, resultImg, np)
 
         Return resultImg
     End Function
