@@ -29,18 +29,40 @@ Public Class DialogAndSaveTests
                 Dim form = Ui.StartMainForm()
                 Dim photo = Ui.MakePhoto(600, 800)
                 Dim chosen As String = Nothing
+                Dim pickSizeAndOK = Sub(f As Form)
+                                        Dim item = DirectCast(f, EzSettingForm).SizeSelector1.ListView1.Items.Cast(Of ListViewItem).First(Function(i) Not i.Selected)
+                                        item.Selected = True
+                                        chosen = item.Text
+                                        f.DialogResult = DialogResult.OK
+                                    End Sub
                 Ui.Answer(Sub() form.tmiEzSetting.PerformClick(),
                        Sub(f)
                            GetType(EzSettingForm).GetField("_openFileName", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, photo)
-                           Dim item = DirectCast(f, EzSettingForm).SizeSelector1.ListView1.Items.Cast(Of ListViewItem).First(Function(i) Not i.Selected)
-                           item.Selected = True
-                           chosen = item.Text
-                           f.DialogResult = DialogResult.OK
+                           pickSizeAndOK(f)
                        End Sub)
                 Assert.Equal(IO.Path.GetFileNameWithoutExtension(photo), form.TabControl.SelectedTab.Text)
                 Assert.Equal(600, Ui.Canvas(form).Image.Width)
                 Assert.Equal(chosen, Ui.Canvas(form).Settings.PhotoSizeSet.Name)
                 Assert.Equal(chosen, CommonMethods.LoadDefault().PhotoSizeSet.Name)
+                ' A file picked with 参照... that is no picture shows none and ended the program; on OK,
+                ' FileOpen reports it, the tab keeps its name and the chosen size still applies.
+                Dim notImage = IO.Path.Combine(IO.Path.GetDirectoryName(photo), "notimage.jpg")
+                IO.File.WriteAllText(notImage, "not a picture")
+                Dim ez As EzSettingForm = Nothing
+                Ui.Answer(Sub() form.tmiEzSetting.PerformClick(),
+                       Sub(f)
+                           ez = DirectCast(f, EzSettingForm)
+                           ez.BeginInvoke(New Action(AddressOf ez.btnFile.PerformClick))
+                       End Sub,
+                       Sub(f) Choose(ez.OpenFileDialog1, notImage),
+                       Sub(f)
+                           Assert.Null(ez.pbxImage.Image)
+                           pickSizeAndOK(f)
+                       End Sub)
+                IO.File.Delete(notImage)
+                Assert.Equal("ファイルのオープンに失敗しました：" & notImage, form.tslInfo.Text)
+                Assert.Equal(IO.Path.GetFileNameWithoutExtension(photo), form.TabControl.SelectedTab.Text)
+                Assert.Equal(chosen, Ui.Canvas(form).Settings.PhotoSizeSet.Name)
                 Done(form)
             End Sub)
     End Sub
@@ -117,10 +139,10 @@ Public Class DialogAndSaveTests
                 Dim okSettings As Action(Of Form) = Sub(f) DirectCast(f, SettingForm).btnOK.PerformClick()
                 ' The first save fails and shows the error dialog; the settings dialog then comes back.
                 Dim titles = Ui.Answer(Sub() form.btnFileSave.PerformClick(),
-                                    okSettings, Sub(f) SaveAs(form, "/proc/x.jpg"), Sub(f) f.DialogResult = DialogResult.OK,
+                                    okSettings, Sub(f) Choose(form.SaveFileDialog1, "/proc/x.jpg"), Sub(f) f.DialogResult = DialogResult.OK,
                                     okSettings, Sub(f)
                                                     proposed = form.SaveFileDialog1.FileName
-                                                    SaveAs(form, IO.Path.Combine(folder, proposed))
+                                                    Choose(form.SaveFileDialog1, IO.Path.Combine(folder, proposed))
                                                 End Sub)
                 Assert.StartsWith("エラー", titles(2))
                 Assert.Equal("id_photo.jpg", proposed)
@@ -202,9 +224,9 @@ Public Class DialogAndSaveTests
         Return GetType(MainForm).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)
     End Function
 
-    ''' <summary>Types path into Mono's save dialog and clicks its Save button.</summary>
-    Private Shared Sub SaveAs(form As MainForm, path As String)
-        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form.SaveFileDialog1)
+    ''' <summary>Types path into Mono's file dialog and clicks its Save or Open button.</summary>
+    Private Shared Sub Choose(dialog As FileDialog, path As String)
+        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog)
         DirectCast(field("fileNameComboBox"), ComboBox).Text = path
         DirectCast(field("openSaveButton"), Button).PerformClick()
     End Sub

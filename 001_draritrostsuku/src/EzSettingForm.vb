@@ -30,9 +30,14 @@ Public Class EzSettingForm
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             _openFileName = OpenFileDialog1.FileName
             txtFileName.Text = _openFileName
-            Using fs As New IO.FileStream(_openFileName, IO.FileMode.Open, IO.FileAccess.Read)
-                pbxImage.Image = New Bitmap(fs)
-            End Using
+            ' A file that is no picture shows none; on OK, FileOpen reports it as it does any other.
+            Try
+                Using fs As New IO.FileStream(_openFileName, IO.FileMode.Open, IO.FileAccess.Read)
+                    pbxImage.Image = New Bitmap(fs)
+                End Using
+            Catch ex As Exception
+                pbxImage.Image = Nothing
+            End Try
         End If
     End Sub
 End Class
