@@ -145,7 +145,8 @@ Public Class SizeAndBoxTests
     Public Sub PhotoBoxEditRefusesEmptyNameDeleteRemovesFolderAndGoneFoldersAreDropped()
         Ui.Run(Sub()
             Dim box = CommonMethods.LoadPhotoBox()
-            Dim keep As New PhotoBoxData With {.Name = "Keep", .TakenDate = Now, .Settings = New Settings}
+            ' Keep has no taken date, as in the form's "(未登録)" group.
+            Dim keep As New PhotoBoxData With {.Name = "Keep", .Settings = New Settings}
             Dim gone As New PhotoBoxData With {.Name = "Gone", .TakenDate = Now, .Settings = New Settings}
             For Each d In {keep, gone}
                 d.Image = New Bitmap(60, 80) : d.Thumbnail = New Bitmap(30, 40)

@@ -45,12 +45,13 @@ Public Class CommonMethods
                 New XmlSerializer(GetType(SizeSetCollection),
                     New Type() {GetType(SizeSet)})
             'ファイルを開く
-            Dim fs As New FileStream(appPath & "\stsuku\PhotoSize.xml", FileMode.Open, FileAccess.Read)
-            '読み込んで逆シリアル化する
-            Dim objA As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
-            '閉じる
-            fs.Close()
-            Return objA
+            Using fs As New FileStream(appPath & "\stsuku\PhotoSize.xml", FileMode.Open, FileAccess.Read)
+                '読み込んで逆シリアル化する
+                Dim objA As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
+                '閉じる
+                fs.Close()
+                Return objA
+            End Using
         Else
             Return InitPhotoSize()
         End If
@@ -83,12 +84,13 @@ Public Class CommonMethods
                 New XmlSerializer(GetType(SizeSetCollection),
                     New Type() {GetType(SizeSet)})
             'ファイルを開く
-            Dim fs As New FileStream(appPath & "\stsuku\PrintSize.xml", FileMode.Open, FileAccess.Read)
-            '読み込んで逆シリアル化する
-            Dim objA As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
-            '閉じる
-            fs.Close()
-            Return objA
+            Using fs As New FileStream(appPath & "\stsuku\PrintSize.xml", FileMode.Open, FileAccess.Read)
+                '読み込んで逆シリアル化する
+                Dim objA As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
+                '閉じる
+                fs.Close()
+                Return objA
+            End Using
         Else
             Return InitPrintSize()
         End If
@@ -122,12 +124,13 @@ Public Class CommonMethods
             Dim serializer As _
                 New XmlSerializer(GetType(Settings))
             'ファイルを開く
-            Dim fs As New FileStream(appPath & "\stsuku\DefaultSettings.xml", FileMode.Open, FileAccess.Read)
-            '読み込んで逆シリアル化する
-            Dim objA As Settings = DirectCast(serializer.Deserialize(fs), Settings)
-            '閉じる
-            fs.Close()
-            Return objA
+            Using fs As New FileStream(appPath & "\stsuku\DefaultSettings.xml", FileMode.Open, FileAccess.Read)
+                '読み込んで逆シリアル化する
+                Dim objA As Settings = DirectCast(serializer.Deserialize(fs), Settings)
+                '閉じる
+                fs.Close()
+                Return objA
+            End Using
         Else
             ' A new Settings object is returned when no file exists, so callers always get an
             ' object back.
@@ -162,21 +165,22 @@ Public Class CommonMethods
             Dim serializer As _
                 New XmlSerializer(GetType(PhotoBox))
             'ファイルを開く
-            Dim fs As New FileStream(appPath & "\PhotoBox.xml", FileMode.Open, FileAccess.Read)
-            '読み込んで逆シリアル化する
-            Dim box As PhotoBox = DirectCast(serializer.Deserialize(fs), PhotoBox)
-            Dim objA As New PhotoBox
-            '閉じる
-            fs.Close()
-            ' Entries whose folder, image.jpg or thumbnail.jpg is missing are dropped from the
-            ' returned box. PhotoBox.xml itself is left as it is until SavePhotoBox runs.
-            For Each item As PhotoBoxData In box.Items
-                If Not Directory.Exists(appPath & "\" & item.ID) Then Continue For
-                If Not File.Exists(appPath & "\" & item.ID & "\image.jpg") Then Continue For
-                If Not File.Exists(appPath & "\" & item.ID & "\thumbnail.jpg") Then Continue For
-                objA.Add(item)
-            Next
-            Return objA
+            Using fs As New FileStream(appPath & "\PhotoBox.xml", FileMode.Open, FileAccess.Read)
+                '読み込んで逆シリアル化する
+                Dim box As PhotoBox = DirectCast(serializer.Deserialize(fs), PhotoBox)
+                Dim objA As New PhotoBox
+                '閉じる
+                fs.Close()
+                ' Entries whose folder, image.jpg or thumbnail.jpg is missing are dropped from the
+                ' returned box. PhotoBox.xml itself is left as it is until SavePhotoBox runs.
+                For Each item As PhotoBoxData In box.Items
+                    If Not Directory.Exists(appPath & "\" & item.ID) Then Continue For
+                    If Not File.Exists(appPath & "\" & item.ID & "\image.jpg") Then Continue For
+                    If Not File.Exists(appPath & "\" & item.ID & "\thumbnail.jpg") Then Continue For
+                    objA.Add(item)
+                Next
+                Return objA
+            End Using
         Else
             Return New PhotoBox
         End If
@@ -209,9 +213,6 @@ Public Class CommonMethods
         If Not Directory.Exists(appPath) Then
             Directory.CreateDirectory(appPath)
         End If
-        'ファイルを開く
-        Dim fs As New FileStream(appPath & "\PhotoBoxData.xml", FileMode.Create, FileAccess.Write)
-
         ' With InfoOnly set, only PhotoBoxData.xml is rewritten, and any existing JPEG files are
         ' kept.
         If Not InfoOnly Then
@@ -229,6 +230,9 @@ Public Class CommonMethods
         ' The time is set on the caller's object before serializing, so the XML and the in-memory
         ' item carry the same AddedDate.
         data.AddedDate = DateTime.Now
+        ' Opened only now, so a failed JPEG save leaves the previous PhotoBoxData.xml as it was.
+        'ファイルを開く
+        Dim fs As New FileStream(appPath & "\PhotoBoxData.xml", FileMode.Create, FileAccess.Write)
         'シリアル化し、XMLファイルに保存する
         serializer.Serialize(fs, data)
         '閉じる

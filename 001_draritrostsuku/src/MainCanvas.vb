@@ -128,6 +128,7 @@ Public Class MainCanvas
             g2 = Graphics.FromImage(nbmp2)
             g2.DrawImage(nbmp, 0, 0, nbmp2.Width, nbmp2.Height)
             g2.Dispose()
+            nbmp.Dispose()
 
             Return nbmp2
 
@@ -178,7 +179,7 @@ Public Class MainCanvas
     ''' Lays out PrintPics copies of size 1, then PrintPics2 copies of size 2, in rows on the page.
     ''' </summary>
     Public Sub DrawImage(ByVal PrintPageGraphics As Graphics, ByVal PrintableArea As RectangleF, ByVal MarginLeft As Single, ByVal MarginTop As Single, Optional ByVal PrintFlag As Boolean = False, Optional ByVal IsPreview As Boolean = False, Optional ByVal OffSet As Integer = 1)
-        Dim g As Graphics = Nothing, pn As Pen = Nothing
+        Dim g As Graphics = Nothing, pn As Pen = Nothing, nbmp0 As Bitmap = Nothing, nbmp As Bitmap = Nothing, nbmp2 As Bitmap = Nothing
 
         Try
             PrintPageGraphics.Clear(Color.White)
@@ -205,7 +206,7 @@ Public Class MainCanvas
             ' 1 30x40 mm, size 2 24x30 mm, r = (100,200,600,800) gives dblScalee 0.75 and r2 =
             ' (60,150,480,600).
             Dim dblScalee As Single = CSng(_localsettings.PhotoSize2.Height / _localsettings.PhotoSize.Height)
-            Dim nbmp0 As New Bitmap(CInt(_inputBitmap.Width * dblScalee), CInt(_inputBitmap.Height * dblScalee))
+            nbmp0 = New Bitmap(CInt(_inputBitmap.Width * dblScalee), CInt(_inputBitmap.Height * dblScalee))
             g = Graphics.FromImage(nbmp0)
             g.InterpolationMode = Drawing2D.InterpolationMode.High
             g.DrawImage(_inputBitmap, 0, 0, nbmp0.Width, nbmp0.Height)
@@ -235,11 +236,11 @@ Public Class MainCanvas
             End If
 
             '写真を切り抜き
-            Dim nbmp As New Bitmap(r.Width, r.Height)
+            nbmp = New Bitmap(r.Width, r.Height)
             g = Graphics.FromImage(nbmp)
             g.DrawImage(_inputBitmap, 0, 0, r, GraphicsUnit.Pixel)
             g.Dispose()
-            Dim nbmp2 As New Bitmap(r2.Width, r2.Height)
+            nbmp2 = New Bitmap(r2.Width, r2.Height)
             ' nbmp2 is filled only when size-2 copies are asked for, and it is chosen in the loops
             ' only in that case.
             If _localsettings.PrintPics2 > 0 Then
@@ -410,6 +411,9 @@ Public Class MainCanvas
             If Not IsNothing(pn) Then
                 pn.Dispose()
             End If
+            If Not IsNothing(nbmp0) Then nbmp0.Dispose()
+            If Not IsNothing(nbmp) Then nbmp.Dispose()
+            If Not IsNothing(nbmp2) Then nbmp2.Dispose()
         End Try
 
     End Sub
@@ -743,7 +747,7 @@ Public Class MainCanvas
                         cond = DragCondition.Created
                         PreviewPictureBox.Image = PreviewImage()
                         pbxMain.Invalidate()
-                        brdr.Dispose() : g.Dispose()
+                        brdr.Dispose() : g.Dispose() : pn.Dispose()
 
                 End Select
 
@@ -862,6 +866,7 @@ Public Class MainCanvas
             e.Graphics.DrawRectangle(pn, ePoint.X - DragAreaWidth, sPoint.Y - DragAreaWidth, DragAreaWidth * 2 + 1, DragAreaWidth * 2 + 1)
 
             brdr.Dispose()
+            pn.Dispose()
         End If
 
     End Sub

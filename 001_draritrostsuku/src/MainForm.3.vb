@@ -63,9 +63,9 @@ Partial Public Class MainForm
             End If
 
             Dim ext As String '拡張子
-            ' Only the extension ".bmp" selects BMP output; every other source type is offered as
-            ' JPEG.
-            Select Case Path.GetExtension(FileName)
+            ' Only the extension ".bmp", in any case, selects BMP output; every other source type is
+            ' offered as JPEG.
+            Select Case Path.GetExtension(FileName).ToLower
                 Case ".bmp"
                     Me.SaveFileDialog1.FilterIndex = 2
                     ext = ".bmp"
@@ -110,6 +110,7 @@ Partial Public Class MainForm
                     Case Else
                         bmp.Save(Me.SaveFileDialog1.FileName, CommonMethods.GetImageCodecInfo("image/jpeg"), CommonMethods.GetEncoderParameters(My.Settings.OutputQuality))
                 End Select
+                bmp.Dispose()
                 canvas.SavedFlg = True
                 canvas = Nothing
                 StatusMessage("ファイルに出力しました：" & Me.SaveFileDialog1.FileName)
@@ -158,12 +159,13 @@ Partial Public Class MainForm
                 End If
                 ' The format follows the loaded file's extension, because this writes back to that
                 ' same path.
-                Select Case IO.Path.GetExtension(FileName)
+                Select Case IO.Path.GetExtension(FileName).ToLower
                     Case ".bmp"
                         bmp.Save(FileName, Imaging.ImageFormat.Bmp)
                     Case Else
                         bmp.Save(FileName, CommonMethods.GetImageCodecInfo("image/jpeg"), CommonMethods.GetEncoderParameters(My.Settings.OutputQuality))
                 End Select
+                bmp.Dispose()
                 canvas.SavedFlg = True
                 canvas = Nothing
                 StatusMessage("ファイルに出力しました：" & FileName)
@@ -242,6 +244,9 @@ Partial Public Class MainForm
         ' drawn into.
         gra.DrawRectangle(sPen, CInt(bmp.Width * (My.Settings.ExtraPercentage / 100)), CInt(bmp.Height * (My.Settings.ExtraPercentage / 100)), bmp.Width, bmp.Height)
         gra.Dispose()
+        sPen.Dispose()
+        ' The bordered copy replaces bmp in the callers, so bmp is released here.
+        bmp.Dispose()
 
         ' The border makes the image larger than the fixed-size dpi in GetOutputBitmap allowed, so
         ' it is scaled back down here.
@@ -284,6 +289,8 @@ Partial Public Class MainForm
             gra = Graphics.FromImage(fixedBmp)
             gra.InterpolationMode = Drawing2D.InterpolationMode.High
             gra.DrawImage(bmp, 0, 0, fixedBmp.Width, fixedBmp.Height)
+            ' The scaled copy replaces bmp in the caller, so bmp is released here.
+            bmp.Dispose()
             Return fixedBmp
 
         Catch ex As Exception

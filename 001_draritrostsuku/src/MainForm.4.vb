@@ -122,6 +122,7 @@ Partial Public Class MainForm
          New Rectangle(New Point, orgbitmap.Size),
          0, 0, orgbitmap.Width, orgbitmap. _
          Height, GraphicsUnit.Pixel, ia)
+        dg.Dispose() : ia.Dispose()
 
         ' SetImage is called before RefreshPreview so the preview is built from the new image.
         DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).SetImage(destbitmap, "モノクロ化")
@@ -154,6 +155,7 @@ Partial Public Class MainForm
            New Rectangle(New Point, orgbitmap.Size),
            0, 0, orgbitmap.Width, orgbitmap.
            Height, GraphicsUnit.Pixel, ia)
+        dg.Dispose() : ia.Dispose()
 
         DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).SetImage(destbitmap, "セピア化")
         DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).RefreshPreview()
@@ -181,6 +183,7 @@ Partial Public Class MainForm
            New Rectangle(New Point, orgbitmap.Size),
            0, 0, orgbitmap.Width, orgbitmap.
            Height, GraphicsUnit.Pixel, ia)
+        dg.Dispose() : ia.Dispose()
 
         DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).SetImage(destbitmap, "ネガ/ポジ 変換")
         DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).RefreshPreview()

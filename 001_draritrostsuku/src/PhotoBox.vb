@@ -86,11 +86,9 @@ Public Class PhotoBoxDataComparer
 		Case ComparerMode.Name
 			result = String.Compare(itemX.Name, itemY.Name)
 		Case ComparerMode.TakenDate
-			' Both dates are turned into current-culture text and parsed back, so only the
-			' parts that text shows are compared.
-			result = DateTime.Compare(DateTime.Parse(CStr(itemX.TakenDate)), DateTime.Parse(CStr(itemY.TakenDate)))
+			result = DateTime.Compare(itemX.TakenDate, itemY.TakenDate)
 		Case ComparerMode.AddedDate
-			result = DateTime.Compare(DateTime.Parse(CStr(itemX.AddedDate)), DateTime.Parse(CStr(itemY.AddedDate)))
+			result = DateTime.Compare(itemX.AddedDate, itemY.AddedDate)
 		Case ComparerMode.Size
 			' Only the height is compared, so two photos with the same height and different
 			' widths rank as equal. If Settings is Nothing, this line throws.

@@ -85,7 +85,7 @@ Public Class PhotoBoxForm
         Dim thumbnail As New Bitmap(w, h)
         Dim g As Graphics = Graphics.FromImage(thumbnail)
         ' The white fill shows in the margins left around the scaled image.
-        g.FillRectangle(New SolidBrush(Color.White), 0, 0, w, h)
+        g.FillRectangle(Brushes.White, 0, 0, w, h)
         'paddingを考慮し、はみ出ない最大の大きさを求める
         Dim scalew As Double = CDbl((w - padding * 2) / image.Width)
         Dim scaleh As Double = CDbl((h - padding * 2) / image.Height)
@@ -308,7 +308,13 @@ Public Class PhotoBoxForm
             Me.btnEdit.Enabled = False
         Else
             Me.txtName.Text = item.Name
-            Me.dtpTakenDate.Value = item.TakenDate
+            ' An unset TakenDate (the default Date value) is below the picker's range, so today is
+            ' offered instead, as when the photo is added.
+            If item.TakenDate = New Date Then
+                Me.dtpTakenDate.Value = Now
+            Else
+                Me.dtpTakenDate.Value = item.TakenDate
+            End If
             Me.txtTakenDate.Text = item.TakenDate.ToLongDateString
             Me.txtMemo.Text = item.Memo
             Me.txtAddedDate.Text = item.AddedDate.ToLongDateString

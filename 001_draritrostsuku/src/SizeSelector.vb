@@ -55,6 +55,7 @@ Public Class SizeSelector
         ' The list is reloaded with the dialog's name whatever the dialog returned, so a newly
         ' added size ends up selected.
         LoadSizeSet(frm.txtName.Text)
+        frm.Dispose()
     End Sub
 
     Private Sub btnEdit_Click(sender As Object, e As EventArgs) Handles btnEdit.Click
@@ -67,6 +68,7 @@ Public Class SizeSelector
 
         frm.ShowDialog()
         LoadSizeSet(frm.txtName.Text)
+        frm.Dispose()
     End Sub
 
     Public Sub LoadSizeSet(Optional ByVal Name As String = "")
@@ -99,10 +101,11 @@ Public Class SizeSelector
         listViewItemSorter.Order = SortOrder.Ascending
         ListView1.Sort()
         SetContextMenu()
-        ' FindItemWithText matches the first item whose text begins with Name, taken in the sorted
-        ' order just built.
-        If Not IsNothing(ListView1.FindItemWithText(Name)) Then
-            SelectSize(ListView1.FindItemWithText(Name).Index)
+        ' The item named Name is selected; failing that (an empty Name from a cancelled dialog),
+        ' the first item whose text begins with Name, taken in the sorted order just built.
+        Dim found As ListViewItem = If(ListView1.FindItemWithText(Name, False, 0, False), ListView1.FindItemWithText(Name))
+        If Not IsNothing(found) Then
+            SelectSize(found.Index)
         End If
     End Sub
     Private Sub SelectSize(ByVal idx As Integer)
