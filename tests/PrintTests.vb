@@ -95,6 +95,9 @@ Public Class PrintTests
         ' 100 x 127, three 35 x 45 first: one 24 x 30 fills the gap at the end of row 1, two follow the
         ' third 35 x 45 in row 2, four fill row 3.
         Assert.Equal(7, CommonMethods.CalcPics2(New SizeF(100, 127), New Size(35, 45), 3, New Size(24, 30), PointF.Empty, 0, 0, 0, False))
+        ' A photo wider than the sheet fits in no row, also as the second size after two 30 x 24.
+        Assert.Equal(0, CommonMethods.CalcPics(New SizeF(89, 127), New Size(100, 24), PointF.Empty, 0, 0, 0, False))
+        Assert.Equal(0, CommonMethods.CalcPics2(New SizeF(89, 127), New Size(30, 24), 2, New Size(100, 24), PointF.Empty, 0, 0, 0, False))
     End Sub
 
     <Fact>

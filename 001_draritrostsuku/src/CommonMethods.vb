@@ -320,7 +320,7 @@ Public Class CommonMethods
                     maxHeight = 0
                 End If
                 '終了　はみ出た
-                If (margin.Y + baseP.Y + photoSize.Height) > IIf(direction = True, printSize.Width, printSize.Height) Then Exit Do
+                If (margin.Y + baseP.Y + photoSize.Height) > IIf(direction = True, printSize.Width, printSize.Height) OrElse (margin.X + baseP.X + photoSize.Width) > IIf(direction = False, printSize.Width, printSize.Height) Then Exit Do
                 baseP.X += (photoSize.Width + periodSpaceX)
                 If maxHeight < photoSize.Height Then
                     maxHeight = photoSize.Height
@@ -376,7 +376,7 @@ Public Class CommonMethods
                     End If
                 End If
                 '終了　はみ出た
-                If (margin.Y + baseP.Y + tmp.Height) > IIf(direction = True, printSize.Width, printSize.Height) Then Exit Do
+                If (margin.Y + baseP.Y + tmp.Height) > IIf(direction = True, printSize.Width, printSize.Height) OrElse (margin.X + baseP.X + tmp.Width) > IIf(direction = False, printSize.Width, printSize.Height) Then Exit Do
                 If isSet2 = False Then
                     baseP.X += (photoSize.Width + periodSpaceX)
                     If maxHeight < photoSize.Height Then
