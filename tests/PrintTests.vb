@@ -12,7 +12,7 @@ Public Class PrintTests
         Ui.Run(Sub()
                    Dim folder = PdfFolder(), before = PdfFiles(folder)
                    Dim s = Global.draritro.stsuku.My.MySettings.Default
-                   Dim saved = {s.PrinterName, s.PaperName}, wasFree = s.FreeVersion
+                   Dim saved = {s.PrinterName, s.PaperName}, wasFree = s.FreeVersion, textSize = s.DrawStringSize
                    Dim form = Ui.StartMainForm()
                    form.FileOpen({Ui.MakePhoto(900, 1200)})
                    Dim counts As String = Nothing, boxes = 0, pages = 0, limit = Now.AddSeconds(30)
@@ -29,8 +29,10 @@ Public Class PrintTests
                        If counts IsNot Nothing OrElse pages = 0 Then dlg.Close() : Return
                        counts = dlg.txtPrintName.Text & " " & dlg.txtPaperSize.Text & " " & dlg.tbxPics.Text
                        dlg.cbxPics.SelectedItem = 10
-                       dlg.nudOffset.Value = 3
                        dlg.btnUpdate.PerformClick()
+                       ' Start position and text size changed after 更新 are taken by OK as well.
+                       dlg.nudOffset.Value = 3
+                       dlg.nudDrawStringSize.Value = 12
                        ' Printing waits outside the tick, so that the timer still answers boxes.
                        dlg.BeginInvoke(New MethodInvoker(AddressOf dlg.btnOK.PerformClick))
                    End Sub
@@ -40,12 +42,13 @@ Public Class PrintTests
                        Ui.Answer(Sub() form.btnUpgrade.PerformClick(), DialogResult.Yes, DialogResult.OK)
                        timer.Start()
                        form.btnPrint.PerformClick()
+                       counts &= " " & s.DrawStringSize
                    Finally
                        timer.Dispose()
-                       s.PrinterName = saved(0) : s.PaperName = saved(1) : s.FreeVersion = wasFree
+                       s.PrinterName = saved(0) : s.PaperName = saved(1) : s.FreeVersion = wasFree : s.DrawStringSize = textSize
                    End Try
-                   ' A4 (209.8 x 296.9 mm), 30 x 40 mm photos, margins and spacing 1 mm: 6 per row, 7 rows.
-                   Assert.Equal("PDF A4 42", counts)
+                   ' A4 (209.8 x 296.9 mm), 30 x 40 mm photos, margins and spacing 1 mm: 6 per row, 7 rows; text size 12.
+                   Assert.Equal("PDF A4 42 12", counts)
                    Assert.Equal(0, boxes)
                    Dim pdf = NewPdf(folder, before)
                    Try

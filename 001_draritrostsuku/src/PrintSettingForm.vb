@@ -170,11 +170,14 @@ Public Class PrintSettingForm
         Me.Settings.PeriodSpaceX = CInt(Me.nudPeriodSpaceX.Value)
         Me.Settings.PeriodSpaceY = CInt(Me.nudPeriodSpaceY.Value)
         My.Settings.DrawFileName = Me.chkDrawFileName.Checked
+        My.Settings.DrawStringSize = Me.nudDrawStringSize.Value
+        My.Settings.DrawStringMargin = Me.nudDrawStringMargin.Value
         My.Settings.PrintPeriodSpaceX = CInt(Me.nudPeriodSpaceX.Value)
         My.Settings.PrintPeriodSpaceY = CInt(Me.nudPeriodSpaceY.Value)
         My.Settings.PrintMarginLeft = CInt(Me.nudMarginLeft.Value)
         My.Settings.PrintMarginTop = CInt(Me.nudMarginTop.Value)
         My.Settings.DrawLines = Me.cbxDrawLines.Checked
+        MainForm.PrintOffSet = CInt(Me.nudOffset.Value)
 
         ' Trial count and saved flag change only when Print returns without an exception. The form
         ' closes in every case.
@@ -427,7 +430,7 @@ Public Class PrintSettingForm
 		My.Settings.PrintMarginLeft = CInt(nudMarginLeft.Value)
 		My.Settings.PrintMarginTop = CInt(nudMarginTop.Value)
 		My.Settings.DrawLines = cbxDrawLines.Checked
-		' The print start position reaches MainForm only here.
+		' The print start position reaches MainForm here and on OK.
 		MainForm.PrintOffSet = CInt(Me.nudOffset.Value)
 		PrintPreviewControl1.InvalidatePreview()
 		pnlUpdate.Visible = False
