@@ -42,11 +42,20 @@ Public Class EditionAndTabTests
                 Dim again = Ui.StartMainForm()
                 Dim s = Ui.Canvas(again).Settings
                 Assert.Equal(("2L", True, 6, 30), (s.PrintSizeSet.Name, s.PrintDirection, s.PrintPics, s.PeriodSpaceX))
+                ' Saved without a double-print size, the dialog opens again with its counts.
+                Ui.Answer(Sub() again.tmiSetting.PerformClick(), Sub(box)
+                    DirectCast(box, SettingForm).SizeSelector2.ListView1.SelectedItems.Clear()
+                    DirectCast(box, SettingForm).btnOK.PerformClick()
+                End Sub)
+                Ui.Answer(Sub() again.tmiSetting.PerformClick(), Sub(box)
+                    counts.Add(DirectCast(box, SettingForm).tbxPics.Text)
+                    box.DialogResult = DialogResult.Cancel
+                End Sub)
                 again.Close()
             End Sub)
             Prefs.MarginTop = margins.MarginTop
             Prefs.MarginLeft = margins.MarginLeft
-            Assert.Equal({"6", "12", "9", "6"}, counts)
+            Assert.Equal({"6", "12", "9", "6", "6"}, counts)
         End Sub)
     End Sub
 

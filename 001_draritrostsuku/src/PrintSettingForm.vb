@@ -96,7 +96,7 @@ Public Class PrintSettingForm
 			Catch ex As Exception
 			End Try
 
-			Me.SizeSelector1.LoadSizeSet(Me.Settings.PhotoSizeSet2.Name)
+			Me.SizeSelector1.LoadSizeSet(If(Me.Settings.PhotoSizeSet2, Me.Settings.PhotoSizeSet).Name)
 			Me.nudExtraSpace.Value = Me.Settings.ExtraSpace
 			Me.chkDrawFileName.Checked = My.Settings.DrawFileName
 			Me.nudDrawStringSize.Value = My.Settings.DrawStringSize
@@ -143,7 +143,7 @@ Public Class PrintSettingForm
 			' controls one by one; Load itself forces the calculation with ignoreFlg.
 			flgLoad = True
 		Catch ex As Exception
-
+			MainForm.StatusMessage(ex.Message, True)
 		End Try
 
 	End Sub

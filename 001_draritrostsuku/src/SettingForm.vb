@@ -25,7 +25,7 @@ Public Class SettingForm
 
         Try
             SizeSelector1.LoadSizeSet(Settings.PrintSizeSet.Name)
-            SizeSelector2.LoadSizeSet(Settings.PhotoSizeSet2.Name)
+            SizeSelector2.LoadSizeSet(If(Settings.PhotoSizeSet2, Settings.PhotoSizeSet).Name)
 
             If Settings.PrintDirection Then
                 Me.rbnNone.Checked = False
@@ -81,7 +81,7 @@ Public Class SettingForm
             flgLoad = True
 
         Catch ex As Exception
-
+            My.Forms.MainForm.StatusMessage(ex.Message, True)
         End Try
 
     End Sub
