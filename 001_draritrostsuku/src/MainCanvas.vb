@@ -293,9 +293,9 @@ Public Class MainCanvas
                 End If
                 If x0 + ptFrom.X - PrintableArea.Left + szNow.Width > PrintableArea.Width Then
                     ' When size 1 is at least as tall as size 2 and wider, a size-2 copy is tried
-                    ' in the space left at the end of the row before wrapping. The count follows
-                    ' szNow, not the branch taken, so such a gap filler is counted in iPicHalf2.
-                    If _localsettings.PrintPics2 > 0 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
+                    ' in the space left at the end of the row before wrapping, while size-2 copies
+                    ' remain. Such a gap filler is counted in iPicHalf2.
+                    If iPicHalf2 < _localsettings.PrintPics2 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
                         If x0 + ptFrom.X - PrintableArea.Left + szOrg2.Width <= PrintableArea.Width Then
                             szNow = szOrg2
                             pn.Color = Color.FromArgb(0, 127, 0)
@@ -334,7 +334,7 @@ Public Class MainCanvas
                 If iMaxHeight < szNow.Height Then
                     iMaxHeight = szNow.Height
                 End If
-                If szNow = szOrg Then
+                If szNow = szOrg AndAlso iPicHalf < _localsettings.PrintPics Then
                     iPicHalf += 1
                 Else
                     iPicHalf2 += 1
@@ -353,7 +353,7 @@ Public Class MainCanvas
                     szNow = szOrg2
                 End If
                 If x0 + ptFrom.X - PrintableArea.Left + szNow.Width > PrintableArea.Width Then
-                    If _localsettings.PrintPics2 > 0 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
+                    If iPicHalf2 < _localsettings.PrintPics2 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
                         If x0 + ptFrom.X - PrintableArea.Left + szOrg2.Width <= PrintableArea.Width Then
                             nbmpa = nbmp2
                             szNow = szOrg2
@@ -394,7 +394,7 @@ Public Class MainCanvas
                 If iMaxHeight < szNow.Height Then
                     iMaxHeight = szNow.Height
                 End If
-                If szNow = szOrg Then
+                If szNow = szOrg AndAlso iPicHalf < _localsettings.PrintPics Then
                     iPicHalf += 1
                 Else
                     iPicHalf2 += 1
