@@ -96,7 +96,7 @@ Public Class PrintSettingForm
 			Catch ex As Exception
 			End Try
 
-			Me.SizeSelector1.LoadSizeSet(Me.Settings.PhotoSizeSet2.Name)
+			Me.SizeSelector1.LoadSizeSet(If(Me.Settings.PhotoSizeSet2, Me.Settings.PhotoSizeSet).Name)
 			Me.nudExtraSpace.Value = Me.Settings.ExtraSpace
 			Me.chkDrawFileName.Checked = My.Settings.DrawFileName
 			Me.nudDrawStringSize.Value = My.Settings.DrawStringSize
@@ -143,7 +143,7 @@ Public Class PrintSettingForm
 			' controls one by one; Load itself forces the calculation with ignoreFlg.
 			flgLoad = True
 		Catch ex As Exception
-
+			MainForm.StatusMessage(ex.Message, True)
 		End Try
 
 	End Sub
@@ -170,11 +170,14 @@ Public Class PrintSettingForm
         Me.Settings.PeriodSpaceX = CInt(Me.nudPeriodSpaceX.Value)
         Me.Settings.PeriodSpaceY = CInt(Me.nudPeriodSpaceY.Value)
         My.Settings.DrawFileName = Me.chkDrawFileName.Checked
+        My.Settings.DrawStringSize = Me.nudDrawStringSize.Value
+        My.Settings.DrawStringMargin = Me.nudDrawStringMargin.Value
         My.Settings.PrintPeriodSpaceX = CInt(Me.nudPeriodSpaceX.Value)
         My.Settings.PrintPeriodSpaceY = CInt(Me.nudPeriodSpaceY.Value)
         My.Settings.PrintMarginLeft = CInt(Me.nudMarginLeft.Value)
         My.Settings.PrintMarginTop = CInt(Me.nudMarginTop.Value)
         My.Settings.DrawLines = Me.cbxDrawLines.Checked
+        MainForm.PrintOffSet = CInt(Me.nudOffset.Value)
 
         ' Trial count and saved flag change only when Print returns without an exception. The form
         ' closes in every case.
@@ -427,7 +430,7 @@ Public Class PrintSettingForm
 		My.Settings.PrintMarginLeft = CInt(nudMarginLeft.Value)
 		My.Settings.PrintMarginTop = CInt(nudMarginTop.Value)
 		My.Settings.DrawLines = cbxDrawLines.Checked
-		' The print start position reaches MainForm only here.
+		' The print start position reaches MainForm here and on OK.
 		MainForm.PrintOffSet = CInt(Me.nudOffset.Value)
 		PrintPreviewControl1.InvalidatePreview()
 		pnlUpdate.Visible = False
