@@ -51,6 +51,12 @@ Public Class CanvasTests
                    Assert.Equal(IO.Path.GetFileNameWithoutExtension(photo), form.TabControl.SelectedTab.Text)
                    Assert.StartsWith("ファイルを読み込みました", form.tslInfo.Text)
                    Assert.InRange(r.Width / r.Height - c.Settings.PhotoRatio, -0.02, 0.02)
+                   ' One photo dropped on the window replaces this tab's; when it is too small for the box, a new box is set inside it.
+                   Dim small = Ui.MakePhoto(90, 120)
+                   Ui.Raise(form, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {small}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                   Assert.Equal("ファイルを読み込みました：" & small, form.tslInfo.Text)
+                   r = Box(c)
+                   Assert.True(r.Width > 0 AndAlso r.Height > 0 AndAlso r.X >= 0 AndAlso r.Y >= 0 AndAlso r.Right <= 90 AndAlso r.Bottom <= 120, r.ToString())
                    ' One tab per file; a file that is no image gives the failure status.
                    form.FileOpen({exif, bad})
                    Assert.Equal(3, form.TabControl.TabCount)
@@ -58,7 +64,7 @@ Public Class CanvasTests
                    Assert.Equal(New Date(2021, 3, 4, 5, 6, 7), DirectCast(form.TabControl.TabPages(1).Controls(0), MainCanvas).PhotoBoxData.TakenDate)
                    Assert.Equal("ファイルのオープンに失敗しました：" & bad, form.tslInfo.Text)
                    form.Dispose()
-                   For Each f In {photo, exif, bad} : IO.File.Delete(f) : Next
+                   For Each f In {photo, small, exif, bad} : IO.File.Delete(f) : Next
                End Sub)
     End Sub
 

@@ -166,8 +166,10 @@ Public Class MainCanvasBase
 
             ' Equal corners, both zero before the first box, get a default box from 30% to 70% of
             ' the width and 10% to 60% of the height. For a 400×600 picture that is
-            ' (120,60)-(280,360).
-            If sPoint = ePoint Then
+            ' (120,60)-(280,360). So does a kept box whose top-left corner lies on or past the last
+            ' column or row (a smaller picture loaded into the tab): the clamps below would turn it
+            ' backwards, and GetNewPoints ends such a box as a single point.
+            If sPoint = ePoint OrElse sPoint.X >= pbxMain.Width - 1 OrElse sPoint.Y >= pbxMain.Height - 1 Then
                 sPoint = New Point(CInt(pbxMain.Width * 0.3),
                                    CInt(pbxMain.Height * 0.1))
                 ePoint = New Point(CInt(pbxMain.Width * 0.7),
@@ -1502,8 +1504,8 @@ Public Class MainCanvasBase
 
     ''' <summary>
     ''' Returns a new bitmap of the box cut from the full-size picture, and the caller disposes it.
-    ''' Returns Nothing when there is no picture or the corners are not ordered top-left to
-    ''' bottom-right.
+    ''' Returns Nothing when there is no picture, or the corners are not ordered top-left to
+    ''' bottom-right or leave no width or height.
     ''' </summary>
     Protected Function CreatePreviewImage(sPos As Point, ePos As Point) As Bitmap
         ''grphc As Graphics = NothingはVB2008から少しは進化したけど…
@@ -1514,7 +1516,7 @@ Public Class MainCanvasBase
         Try
             If Not IsNothing(_inputBitmap) Then
                 ''描画の最大・最小を逆にしたらだめだよ
-                If sPos.X > ePos.X OrElse sPos.Y > ePos.Y Then
+                If sPos.X >= ePos.X OrElse sPos.Y >= ePos.Y Then
                     Return Nothing
                 End If
 
