@@ -5,10 +5,12 @@ Partial Class MainCanvasBase
     'ユーザー コントロールがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        If disposing AndAlso components IsNot Nothing Then
-            _inputBitmap.Dispose()
-            _inputMiniBitmap.Dispose()
-            components.Dispose()
+        ' components is never set, so the pictures go whatever it is; either may be Nothing (none
+        ' loaded yet, or let go by ImageRelease).
+        If disposing Then
+            If _inputBitmap IsNot Nothing Then _inputBitmap.Dispose()
+            If _inputMiniBitmap IsNot Nothing Then _inputMiniBitmap.Dispose()
+            If components IsNot Nothing Then components.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub
