@@ -34,7 +34,10 @@ Public Class BrightenForm
 
     Private Sub nudBrightness_ValueChanged(sender As Object, e As EventArgs) Handles nudBrightness.ValueChanged
         tkbBrightness.Value = CInt(nudBrightness.Value)
+        ' The replaced preview is let go, unless it is the unfiltered one pbxBefore shows.
+        Dim old As Image = pbxAfter.Image
         pbxAfter.Image = FilterProcess(CType(pbxBefore.Image, Bitmap), CSng(nudBrightness.Value), CSng(nudContrast.Value))
+        If old IsNot pbxBefore.Image Then old.Dispose()
     End Sub
 
     Private Sub tkbContrast_Scroll(sender As Object, e As EventArgs) Handles tkbContrast.Scroll
@@ -43,7 +46,9 @@ Public Class BrightenForm
 
     Private Sub nudContrast_ValueChanged(sender As Object, e As EventArgs) Handles nudContrast.ValueChanged
         tkbContrast.Value = CInt(nudContrast.Value)
+        Dim old As Image = pbxAfter.Image
         pbxAfter.Image = FilterProcess(CType(pbxBefore.Image, Bitmap), CSng(nudBrightness.Value), CSng(nudContrast.Value))
+        If old IsNot pbxBefore.Image Then old.Dispose()
     End Sub
 
     Private Function FilterProcess(image As Bitmap, brightness As Single, contrast As Single) As Bitmap
@@ -63,6 +68,7 @@ Public Class BrightenForm
         Dim g As Graphics = Graphics.FromImage(resultImg)
         g.DrawImage(image, New Rectangle(0, 0, resultImg.Width, resultImg.Height), 0, 0, image.Width, image.Height, GraphicsUnit.Pixel, ia)
         g.Dispose()
+        ia.Dispose()
         ' libgdiplus (Mono) wraps a channel that falls below 0, where GDI+ stops it at 0.
         ClampBelowZero(image, resultImg, np)
 

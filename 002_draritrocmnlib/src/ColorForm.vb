@@ -39,7 +39,10 @@ Public Class ColorForm
 
     Private Sub nudRed_ValueChanged(sender As Object, e As EventArgs) Handles nudRed.ValueChanged
         tkbRed.Value = CInt(nudRed.Value)
+        ' The replaced preview is let go, unless it is the unfiltered one pbxBefore shows.
+        Dim old As Image = pbxAfter.Image
         pbxAfter.Image = FilterProcess(CType(pbxBefore.Image, Bitmap), CSng(nudRed.Value), CSng(nudGreen.Value), CSng(nudBlue.Value))
+        If old IsNot pbxBefore.Image Then old.Dispose()
     End Sub
 
     Private Sub tkbBlue_Scroll(sender As Object, e As EventArgs) Handles tkbBlue.Scroll
@@ -48,7 +51,9 @@ Public Class ColorForm
 
     Private Sub nudBlue_ValueChanged(sender As Object, e As EventArgs) Handles nudBlue.ValueChanged
         tkbBlue.Value = CInt(nudBlue.Value)
+        Dim old As Image = pbxAfter.Image
         pbxAfter.Image = FilterProcess(CType(pbxBefore.Image, Bitmap), CSng(nudRed.Value), CSng(nudGreen.Value), CSng(nudBlue.Value))
+        If old IsNot pbxBefore.Image Then old.Dispose()
     End Sub
 
     Private Sub tkbGreen_Scroll(sender As Object, e As EventArgs) Handles tkbGreen.Scroll
@@ -57,7 +62,9 @@ Public Class ColorForm
 
     Private Sub nudGreen_ValueChanged(sender As Object, e As EventArgs) Handles nudGreen.ValueChanged
         tkbGreen.Value = CInt(nudGreen.Value)
+        Dim old As Image = pbxAfter.Image
         pbxAfter.Image = FilterProcess(CType(pbxBefore.Image, Bitmap), CSng(nudRed.Value), CSng(nudGreen.Value), CSng(nudBlue.Value))
+        If old IsNot pbxBefore.Image Then old.Dispose()
     End Sub
 
     Private Function FilterProcess(image As Bitmap, red As Single, green As Single, blue As Single) As Bitmap
@@ -74,6 +81,7 @@ Public Class ColorForm
         Dim g As Graphics = Graphics.FromImage(resultImg)
         g.DrawImage(image, New Rectangle(0, 0, resultImg.Width, resultImg.Height), 0, 0, image.Width, image.Height, GraphicsUnit.Pixel, ia)
         g.Dispose()
+        ia.Dispose()
         ' libgdiplus (Mono) wraps a channel that falls below 0, where GDI+ stops it at 0.
         ClampBelowZero(image, resultImg, np)
 
