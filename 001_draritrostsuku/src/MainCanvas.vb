@@ -743,7 +743,7 @@ Public Class MainCanvas
                         cond = DragCondition.Created
                         PreviewPictureBox.Image = PreviewImage()
                         pbxMain.Invalidate()
-                        brdr.Dispose() : g.Dispose()
+                        pn.Dispose() : brdr.Dispose() : g.Dispose()
 
                 End Select
 
@@ -861,6 +861,7 @@ Public Class MainCanvas
             e.Graphics.DrawRectangle(pn, ePoint.X - DragAreaWidth, ePoint.Y - DragAreaWidth, DragAreaWidth * 2 + 1, DragAreaWidth * 2 + 1)
             e.Graphics.DrawRectangle(pn, ePoint.X - DragAreaWidth, sPoint.Y - DragAreaWidth, DragAreaWidth * 2 + 1, DragAreaWidth * 2 + 1)
 
+            pn.Dispose()
             brdr.Dispose()
         End If
 

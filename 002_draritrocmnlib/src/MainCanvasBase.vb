@@ -71,11 +71,15 @@ Public Class MainCanvasBase
 
             ' Using the screen DPI keeps DrawImageUnscaled, used by tilt correction, from resizing
             ' the picture by the file's own DPI.
-            _inputBitmap.SetResolution(Graphics.FromHwnd(Me.Handle).DpiX, Graphics.FromHwnd(Me.Handle).DpiY)
+            Using gScreen As Graphics = Graphics.FromHwnd(Me.Handle)
+                _inputBitmap.SetResolution(gScreen.DpiX, gScreen.DpiY)
+            End Using
 
             ' The display uses this reduced copy. Its size is the picture size times _scale, so
             ' 3000×4000 at 0.33 gives 990×1320.
+            Dim old As Bitmap = _inputMiniBitmap
             _inputMiniBitmap = New Bitmap(Convert.ToInt32(_inputBitmap.Width * _scale), Convert.ToInt32(_inputBitmap.Height * _scale))
+            If Not IsNothing(old) Then old.Dispose()
             Dim g As Graphics = Graphics.FromImage(_inputMiniBitmap)
             g.InterpolationMode = Drawing2D.InterpolationMode.High
             g.DrawImage(_inputBitmap, 0, 0, Convert.ToSingle(_scale * _inputBitmap.Width), Convert.ToSingle(_scale * _inputBitmap.Height))
@@ -822,7 +826,10 @@ Public Class MainCanvasBase
 
                     ' The label height is measured first, so the head label sits just above the
                     ' line.
-                    Dim rect As SizeF = grphc.MeasureString("Head（頭の頂点）", New Font("メイリオ", 10), 300, New StringFormat)
+                    Dim rect As SizeF
+                    Using fn As New Font("メイリオ", 10), sf As New StringFormat
+                        rect = grphc.MeasureString("Head（頭の頂点）", fn, 300, sf)
+                    End Using
                     Call DrawString(1, e.Y - 2 - rect.Height, "Head（頭の頂点）")
                     Exit Sub
                 End If
@@ -871,8 +878,11 @@ Public Class MainCanvasBase
                 rpn.DashStyle = Drawing2D.DashStyle.Dash
                 pbxMain.Refresh()
                 grphc.DrawLine(rpn, pFirst.X, pFirst.Y, e.X, e.Y)
-                grphc.DrawLine(New Pen(Color.Blue, 2), pFirst.X - 8, pFirst.Y, pFirst.X + 8, pFirst.Y)
-                grphc.DrawLine(New Pen(Color.Blue, 2), pFirst.X, pFirst.Y - 8, pFirst.X, pFirst.Y + 8)
+                Using bpn As New Pen(Color.Blue, 2)
+                    grphc.DrawLine(bpn, pFirst.X - 8, pFirst.Y, pFirst.X + 8, pFirst.Y)
+                    grphc.DrawLine(bpn, pFirst.X, pFirst.Y - 8, pFirst.X, pFirst.Y + 8)
+                End Using
+                rpn.Dispose()
                 Call DrawString(e.X + 10, e.Y + 10, "終点（両眼と平行に）")
 
             ElseIf (cond = DragCondition.TiltModifyV) AndAlso (clickCond = ClickCondition.Second) Then
@@ -892,8 +902,11 @@ Public Class MainCanvasBase
                 rpn.DashStyle = Drawing2D.DashStyle.Dash
                 pbxMain.Refresh()
                 grphc.DrawLine(rpn, pFirst.X, pFirst.Y, e.X, e.Y)
-                grphc.DrawLine(New Pen(Color.Blue, 2), pFirst.X - 8, pFirst.Y, pFirst.X + 8, pFirst.Y)
-                grphc.DrawLine(New Pen(Color.Blue, 2), pFirst.X, pFirst.Y - 8, pFirst.X, pFirst.Y + 8)
+                Using bpn As New Pen(Color.Blue, 2)
+                    grphc.DrawLine(bpn, pFirst.X - 8, pFirst.Y, pFirst.X + 8, pFirst.Y)
+                    grphc.DrawLine(bpn, pFirst.X, pFirst.Y - 8, pFirst.X, pFirst.Y + 8)
+                End Using
+                rpn.Dispose()
                 Call DrawString(e.X + 10, e.Y + 10, "終点（顔の中心線と平行に）")
 
             Else
@@ -953,6 +966,7 @@ Public Class MainCanvasBase
                     If (_drawVCenter) Then
                         grphc.DrawLine(Pens.Red, psPos.X, center.Y, peaPos.X, center.Y)
                     End If
+                    rpn.Dispose()
 
                 End If
             End If
@@ -1375,7 +1389,7 @@ Public Class MainCanvasBase
 #End Region
 
     Protected Sub pbxMain_SizeChanged(sender As Object, e As System.EventArgs) Handles pbxMain.SizeChanged
-        Me.Size = New Size(Me.pbxMain.Size.Height, Me.pbxMain.Size.Width)
+        Me.Size = Me.pbxMain.Size
         Call Me.RefreshImage()
     End Sub
 
@@ -1386,7 +1400,9 @@ Public Class MainCanvasBase
         If Not IsNothing(_inputBitmap) Then
             Dim g As Graphics = Nothing
             Try
+                Dim old As Bitmap = _inputMiniBitmap
                 _inputMiniBitmap = New Bitmap(Convert.ToInt32(_inputBitmap.Width * _scale), Convert.ToInt32(_inputBitmap.Height * _scale))
+                If Not IsNothing(old) Then old.Dispose()
                 g = Graphics.FromImage(_inputMiniBitmap)
                 g.InterpolationMode = Drawing2D.InterpolationMode.High
                 g.DrawImage(_inputBitmap, 0, 0, Convert.ToSingle(_scale * _inputBitmap.Width), Convert.ToSingle(_scale * _inputBitmap.Height))
@@ -1423,6 +1439,7 @@ Public Class MainCanvasBase
             grphc.FillRectangle(bs, x, y, tmpSize.Width, tmpSize.Height)
             grphc.DrawRectangle(Pens.Black, x, y, tmpSize.Width, tmpSize.Height)
             grphc.DrawString(str, fn, Brushes.Black, x + 1, y + 1, strFormat)
+            strFormat.Dispose()
 
         Catch ex As Exception
             Throw
