@@ -96,6 +96,9 @@ Public Class CanvasTests
                    form.tsbVCenter.PerformClick()
                    form.tcbScale.SelectedItem = "50%"
                    Assert.Equal(New Size(300, 400), c.pbxMain.Size)
+                   ' Undo after the change of scale puts back the box from before the resize, at the new scale.
+                   form.tmiUndo.PerformClick()
+                   Assert.Equal(r, Box(c))
                    form.tcbScale.SelectedItem = "自動調整"
                    Assert.Equal(Math.Min(c.Width / 600, c.Height / 800), CDbl(c.ImageScale), 3)
                    form.Dispose()

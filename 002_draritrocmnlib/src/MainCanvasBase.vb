@@ -446,6 +446,13 @@ Public Class MainCanvasBase
             Me.ePoint = New Point((Me.ePoint.X / _scale) * value, (Me.ePoint.Y / _scale) * value)
             Me.xCenter = CInt((Me.xCenter / _scale) * value)
             Me.yHead = CInt((Me.yHead / _scale) * value)
+            ' The boxes kept for undo and redo are display pixels as well.
+            For Each stack As ArrayList In {undoStack, redoStack}
+                For i As Integer = 0 To stack.Count - 1
+                    Dim u As UndoData = CType(stack(i), UndoData)
+                    stack(i) = New UndoData(u.str, u.bmp, New Point((u.sPoint.X / _scale) * value, (u.sPoint.Y / _scale) * value), New Point((u.ePoint.X / _scale) * value, (u.ePoint.Y / _scale) * value), u.cond, u.clickCond, u.rotate)
+                Next
+            Next
             ' pbxMain is resized by the same factor, which rebuilds the reduced bitmap through its
             ' SizeChanged handler.
             Me.pbxMain.Size = New System.Drawing.Size(CInt(Me.pbxMain.Width * value / Me._scale), CInt(Me.pbxMain.Height * value / Me._scale))
