@@ -45,7 +45,7 @@ Public Class VersionTests
                        Assert.Contains("現在、最新のバージョンを利用しています。", check("equal.xml", DialogResult.OK))
                        Assert.Contains("現在、最新のバージョンを利用しています。", check("older.xml", DialogResult.OK))
                        Assert.Contains("最新バージョンの情報をダウンロードできませんでした。", check("missing.xml", DialogResult.OK))
-                       ' The check at startup (Form1_Load's VersionCheck(True)) says nothing for an equal
+                       ' The check at startup (MainForm_Load's VersionCheck(True)) says nothing for an equal
                        ' version or a failed download.
                        For Each file In {"equal.xml", "missing.xml"}
                            settings.VersionURL = $"http://127.0.0.1:{port}/{file}"

@@ -220,7 +220,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbOpen.Click
+    Private Sub tsbOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbOpen.Click
         OpenFileDialog()
     End Sub
 
@@ -387,7 +387,7 @@ Partial Public Class MainForm
         VersionCheck(False)
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmiLink.Click
+    Private Sub tmiLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmiLink.Click
         Process.Start(My.Settings.VectorURL)
     End Sub
 
@@ -408,7 +408,7 @@ Partial Public Class MainForm
         CType(TabControl.SelectedTab.Controls.Item(0), MainCanvas).MovingLimit = My.Settings.MovingLimit
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Places the menu and the three tool strips on one row, each strip starting where the
         ' previous one ends.
         MenuStrip1.Location = New Point(0, 0)

@@ -1,6 +1,6 @@
 Public Class OptionSettingForm
 
-    Private Sub SettingForm_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub OptionSettingForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "オプション設定 - " & MainForm.AppTitle
         ' A stored value outside a control's range (DPI 100–2400, size 100–99999, quality 0–100)
         ' throws, and every assignment after it is skipped, keeping its designer default.

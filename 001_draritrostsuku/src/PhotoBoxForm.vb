@@ -34,7 +34,7 @@ Public Class PhotoBoxForm
     Private flgEdit As Boolean
     Private selectedData As PhotoBoxData
 
-    Private Sub LibraryForm_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub PhotoBoxForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         CreateImageList()
         RefreshListView()
         RefreshInfo()

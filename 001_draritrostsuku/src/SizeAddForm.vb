@@ -11,7 +11,7 @@ Public Class SizeAddForm
     _mode = Mode
   End Sub
 
-  Private Sub SettingForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+  Private Sub SizeAddForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     Try
 
 

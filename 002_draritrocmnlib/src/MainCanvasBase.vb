@@ -744,7 +744,7 @@ Public Class MainCanvasBase
     End Sub
 
 #Region "マウスイベント"
-    Protected Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxMain.MouseDown
+    Protected Sub pbxMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxMain.MouseDown
         Me.Focus()
         If (e.Button = MouseButtons.Left) Then
             ''ドラッグモード除外
@@ -806,7 +806,7 @@ Public Class MainCanvasBase
     ''' Overlays are drawn straight on the control after a synchronous Refresh, so every move
     ''' repaints the picture first. The next repaint erases the overlay.
     ''' </summary>
-    Protected Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxMain.MouseMove
+    Protected Sub pbxMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxMain.MouseMove
         Dim grphc As Graphics = Nothing
         Try
             grphc = pbxMain.CreateGraphics
