@@ -80,21 +80,21 @@ Public Class MainCanvas
     ''' </summary>
     Private Function GetTakenDate() As DateTime
 
-        Dim takensDate As DateTime
+        Dim takenDate As DateTime
         For Each item As PropertyItem In PropertyItems
 
             If item.Id = &H9003 And item.Type = 2 Then
                 '項目番号36867が該当の日付項目
 
-                Dim onjDateTakenString As String = System.Text.Encoding.ASCII.GetString(item.Value).Trim(ChrW(0))
-                takensDate = DateTime.ParseExact(onjDateTakenString, "yyyy:MM:dd HH:mm:ss", Nothing)
+                Dim dateTakenString As String = System.Text.Encoding.ASCII.GetString(item.Value).Trim(ChrW(0))
+                takenDate = DateTime.ParseExact(dateTakenString, "yyyy:MM:dd HH:mm:ss", Nothing)
                 Exit For
 
             End If
 
         Next
 
-        Return takensDate
+        Return takenDate
     End Function
 
     ''' <summary>
@@ -148,7 +148,7 @@ Public Class MainCanvas
     ''' <summary>
     ''' Full-size copy of the source. Every property item except id 20507 is copied onto it.
     ''' </summary>
-    Public Function image2() As Bitmap
+    Public Function FullSizeImage() As Bitmap
         Dim g As Graphics = Nothing
         Try
             Dim nbmp As New Bitmap(_inputBitmap.Width, _inputBitmap.Height)
@@ -203,15 +203,15 @@ Public Class MainCanvas
             ' 2 in nbmp0 hold as many pixels as one mm of size 1 in the source. So the same
             ' iExtraSpace fits both crops, as used for r2 below. r2 keeps the vertical framing of
             ' r, takes its width from the size-2 aspect ratio, and is centred on r. Example: size
-            ' 1 30x40 mm, size 2 24x30 mm, r = (100,200,600,800) gives dblScalee 0.75 and r2 =
+            ' 1 30x40 mm, size 2 24x30 mm, r = (100,200,600,800) gives dblScale 0.75 and r2 =
             ' (60,150,480,600).
-            Dim dblScalee As Single = CSng(_localsettings.PhotoSize2.Height / _localsettings.PhotoSize.Height)
-            nbmp0 = New Bitmap(CInt(_inputBitmap.Width * dblScalee), CInt(_inputBitmap.Height * dblScalee))
+            Dim dblScale As Single = CSng(_localsettings.PhotoSize2.Height / _localsettings.PhotoSize.Height)
+            nbmp0 = New Bitmap(CInt(_inputBitmap.Width * dblScale), CInt(_inputBitmap.Height * dblScale))
             g = Graphics.FromImage(nbmp0)
             g.InterpolationMode = Drawing2D.InterpolationMode.High
             g.DrawImage(_inputBitmap, 0, 0, nbmp0.Width, nbmp0.Height)
             g.Dispose()
-            Dim r2 As New Rectangle(CInt((r.X + r.Width / 2.0) * dblScalee - (r.Height * dblScalee * (_localsettings.PhotoSize2.Width / _localsettings.PhotoSize2.Height)) / 2), CInt(r.Y * dblScalee), CInt(r.Height * dblScalee * (_localsettings.PhotoSize2.Width / _localsettings.PhotoSize2.Height)), CInt(r.Height * dblScalee))
+            Dim r2 As New Rectangle(CInt((r.X + r.Width / 2.0) * dblScale - (r.Height * dblScale * (_localsettings.PhotoSize2.Width / _localsettings.PhotoSize2.Height)) / 2), CInt(r.Y * dblScale), CInt(r.Height * dblScale * (_localsettings.PhotoSize2.Width / _localsettings.PhotoSize2.Height)), CInt(r.Height * dblScale))
 
             ' The bleed is added only after r2 is taken, so r2 is centred on the selection without
             ' bleed.
@@ -253,16 +253,16 @@ Public Class MainCanvas
             If Not PrintFlag Then
                 If My.Settings.DrawPhotoSize OrElse My.Settings.DrawFileName Then
                     If Not _localsettings.PrintDirection Then
-                        DrawString2(PrintPageGraphics, _localsettings.PrintSize.Width, _localsettings.PrintSize.Height, CStr(IIf(My.Settings.DrawPhotoSize, _localsettings.PrintSizeSet.ToString, "")), CStr(IIf(My.Settings.DrawFileName, Me.PhotoBoxData.Name, "")))
+                        DrawEdgeLabels(PrintPageGraphics, _localsettings.PrintSize.Width, _localsettings.PrintSize.Height, CStr(IIf(My.Settings.DrawPhotoSize, _localsettings.PrintSizeSet.ToString, "")), CStr(IIf(My.Settings.DrawFileName, Me.PhotoBoxData.Name, "")))
                     Else
-                        DrawString2(PrintPageGraphics, _localsettings.PrintSize.Height, _localsettings.PrintSize.Width, CStr(IIf(My.Settings.DrawPhotoSize, _localsettings.PrintSizeSet.ToString, "")), CStr(IIf(My.Settings.DrawFileName, Me.PhotoBoxData.Name, "")))
+                        DrawEdgeLabels(PrintPageGraphics, _localsettings.PrintSize.Height, _localsettings.PrintSize.Width, CStr(IIf(My.Settings.DrawPhotoSize, _localsettings.PrintSizeSet.ToString, "")), CStr(IIf(My.Settings.DrawFileName, Me.PhotoBoxData.Name, "")))
                     End If
                 End If
             End If
 
             If PrintFlag Then
                 If My.Settings.DrawFileName Then
-                    DrawString3(PrintPageGraphics, Me.PhotoBoxData.Name, PrintableArea.Top, PrintableArea.Left, PrintableArea.Bottom, PrintableArea.Right)
+                    DrawCornerLabels(PrintPageGraphics, Me.PhotoBoxData.Name, PrintableArea.Top, PrintableArea.Left, PrintableArea.Bottom, PrintableArea.Right)
                 End If
             End If
 
@@ -277,15 +277,15 @@ Public Class MainCanvas
             ' The pen is 0.1 mm wide, blue for size 1 and green for size 2.
             pn = New Pen(Color.FromArgb(0, 0, 255), 0.1F)
 
-            Dim iPicHalf As Integer = 0, iPicHalf2 As Integer = 0
+            Dim iPicCount As Integer = 0, iPicCount2 As Integer = 0
             Dim iMaxHeight As Single = 0
             Dim szNow As SizeF
             ' The first pass draws only the cut lines and the second pass draws the photos over
             ' them. The photos hide the inner part of each line, so only the ends beyond each
             ' photo stay visible. Both passes must keep the same placement logic, or lines and
             ' photos will not line up.
-            While iPicHalf < _localsettings.PrintPics OrElse iPicHalf2 < _localsettings.PrintPics2
-                If iPicHalf < _localsettings.PrintPics Then
+            While iPicCount < _localsettings.PrintPics OrElse iPicCount2 < _localsettings.PrintPics2
+                If iPicCount < _localsettings.PrintPics Then
                     szNow = szOrg
                     pn.Color = Color.FromArgb(0, 0, 255)
                 Else
@@ -295,8 +295,8 @@ Public Class MainCanvas
                 If x0 + ptFrom.X - PrintableArea.Left + szNow.Width > PrintableArea.Width Then
                     ' When size 1 is at least as tall as size 2 and wider, a size-2 copy is tried
                     ' in the space left at the end of the row before wrapping, while size-2 copies
-                    ' remain. Such a gap filler is counted in iPicHalf2.
-                    If iPicHalf2 < _localsettings.PrintPics2 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
+                    ' remain. Such a gap filler is counted in iPicCount2.
+                    If iPicCount2 < _localsettings.PrintPics2 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
                         If x0 + ptFrom.X - PrintableArea.Left + szOrg2.Width <= PrintableArea.Width Then
                             szNow = szOrg2
                             pn.Color = Color.FromArgb(0, 127, 0)
@@ -318,7 +318,7 @@ Public Class MainCanvas
                 End If
                 ' OffSet is the 1-based slot where drawing starts. Earlier slots are still laid
                 ' out but left blank. Example: OffSet 4 leaves slots 0 to 2 empty.
-                If iPicHalf + iPicHalf2 >= OffSet - 1 Then
+                If iPicCount + iPicCount2 >= OffSet - 1 Then
                     ' And binds tighter than OrElse. Lines are drawn when ExtraSpace > 0, or when
                     ' ExtraSpace = 0 and DrawLines is set.
                     If _localsettings.ExtraSpace > 0 OrElse _localsettings.ExtraSpace = 0 AndAlso My.Settings.DrawLines Then
@@ -335,18 +335,18 @@ Public Class MainCanvas
                 If iMaxHeight < szNow.Height Then
                     iMaxHeight = szNow.Height
                 End If
-                If szNow = szOrg AndAlso iPicHalf < _localsettings.PrintPics Then
-                    iPicHalf += 1
+                If szNow = szOrg AndAlso iPicCount < _localsettings.PrintPics Then
+                    iPicCount += 1
                 Else
-                    iPicHalf2 += 1
+                    iPicCount2 += 1
                 End If
             End While
 
-            iPicHalf = 0 : iPicHalf2 = 0
+            iPicCount = 0 : iPicCount2 = 0
             ptFrom = New PointF(0.0, 0.0) : iMaxHeight = 0
             Dim nbmpa As Bitmap
-            While iPicHalf < _localsettings.PrintPics OrElse iPicHalf2 < _localsettings.PrintPics2
-                If iPicHalf < _localsettings.PrintPics Then
+            While iPicCount < _localsettings.PrintPics OrElse iPicCount2 < _localsettings.PrintPics2
+                If iPicCount < _localsettings.PrintPics Then
                     nbmpa = nbmp
                     szNow = szOrg
                 Else
@@ -354,7 +354,7 @@ Public Class MainCanvas
                     szNow = szOrg2
                 End If
                 If x0 + ptFrom.X - PrintableArea.Left + szNow.Width > PrintableArea.Width Then
-                    If iPicHalf2 < _localsettings.PrintPics2 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
+                    If iPicCount2 < _localsettings.PrintPics2 AndAlso szOrg.Height >= szOrg2.Height AndAlso szOrg.Width > szOrg2.Width Then
                         If x0 + ptFrom.X - PrintableArea.Left + szOrg2.Width <= PrintableArea.Width Then
                             nbmpa = nbmp2
                             szNow = szOrg2
@@ -373,7 +373,7 @@ Public Class MainCanvas
                     Exit While
                 End If
 
-                If iPicHalf + iPicHalf2 >= OffSet - 1 Then
+                If iPicCount + iPicCount2 >= OffSet - 1 Then
                     ' The crop with bleed is stretched to the photo size plus two bleeds in mm, so
                     ' the bleed pixels fill the bleed area.
                     PrintPageGraphics.DrawImage(nbmpa, CSng(x0 + ptFrom.X), CSng(y0 + ptFrom.Y), szNow.Width + (_localsettings.ExtraSpace * 2), szNow.Height + (_localsettings.ExtraSpace * 2))
@@ -386,7 +386,7 @@ Public Class MainCanvas
 
                     If nbmpa Is nbmp2 Then
                         If Not MainForm.MultiEnabled() Then
-                            DrawString_blue(PrintPageGraphics, CSng(x0 + ptFrom.X + _localsettings.ExtraSpace), CSng(y0 + ptFrom.Y + _localsettings.ExtraSpace), "SAMPLE")
+                            DrawStringBlue(PrintPageGraphics, CSng(x0 + ptFrom.X + _localsettings.ExtraSpace), CSng(y0 + ptFrom.Y + _localsettings.ExtraSpace), "SAMPLE")
                         End If
                     End If
                 End If
@@ -395,10 +395,10 @@ Public Class MainCanvas
                 If iMaxHeight < szNow.Height Then
                     iMaxHeight = szNow.Height
                 End If
-                If szNow = szOrg AndAlso iPicHalf < _localsettings.PrintPics Then
-                    iPicHalf += 1
+                If szNow = szOrg AndAlso iPicCount < _localsettings.PrintPics Then
+                    iPicCount += 1
                 Else
-                    iPicHalf2 += 1
+                    iPicCount2 += 1
                 End If
             End While
 
@@ -432,14 +432,14 @@ Public Class MainCanvas
         g.FillPath(bsh, gp)
         fnt.Dispose()
     End Sub
-    Protected Sub DrawString_blue(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal str As String)
+    Protected Sub DrawStringBlue(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal str As String)
         Me.DrawString(g, x, y, str, Brushes.Blue)
     End Sub
 
     ''' <summary>
     ''' ファイル名の追加（謎仕様）
     ''' </summary>
-    Protected Sub DrawString2(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal sizename As String, ByVal filename As String)
+    Protected Sub DrawEdgeLabels(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal sizename As String, ByVal filename As String)
 
         ' x and y are the paper width and height. The label goes along the bottom right edge and
         ' again vertically down the right edge. The separator is dropped when either part is
@@ -480,7 +480,7 @@ Public Class MainCanvas
     ''' <summary>
     ''' 対角にファイル名を表示（新仕様）
     ''' </summary>
-    Protected Sub DrawString3(ByVal g As Graphics, ByVal str As String, ByVal top As Single, ByVal left As Single, ByVal bottom As Single, ByVal right As Single)
+    Protected Sub DrawCornerLabels(ByVal g As Graphics, ByVal str As String, ByVal top As Single, ByVal left As Single, ByVal bottom As Single, ByVal right As Single)
 
         ' Draws the same text at the top-left and bottom-right corners of the printable area,
         ' inset by the margin.
@@ -493,7 +493,7 @@ Public Class MainCanvas
         Dim sf As StringFormat = New StringFormat()
         Dim sz As SizeF
         Dim bsh As Brush = Brushes.DimGray
-        ' A path in mm moved to each corner, as in DrawString2.
+        ' A path in mm moved to each corner, as in DrawEdgeLabels.
         Dim gp As New Drawing2D.GraphicsPath(), b As RectangleF
 
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
@@ -531,7 +531,7 @@ Public Class MainCanvas
 
                 ElseIf clickCond = ClickCondition.Chin Then
                     ' A chin click that is not below the head top is ignored, and the state stays
-                    ' Third.
+                    ' Chin.
                     If yHead < e.Location.Y Then
                         MainForm.StatusMessage("[パスポートトリミング] パスポートトリミングを適用しました。", False)
                         yChin = e.Location.Y
@@ -540,14 +540,14 @@ Public Class MainCanvas
 
                         Dim ChinHeadHeight As Integer = (yChin - yHead)
                         ' The head-to-chin span is taken as 34 of 45 height units, with 4 units of
-                        ' space above the head top. Example: span 340 gives pphoto 450 and ptree
-                        ' 40. With a 35x45 photo the half width is CInt(450/45*35/2) = 175.
-                        Dim pphoto As Integer = CInt(((ChinHeadHeight / 34) * 45))
-                        Dim pphoto1 As Integer = CInt((((pphoto / _localsettings.PhotoSize.Height) * _localsettings.PhotoSize.Width)) / 2)
-                        Dim ptree As Integer = CInt(((ChinHeadHeight / 34) * 4))
+                        ' space above the head top. Example: span 340 gives photoHeight 450 and
+                        ' topSpace 40. With a 35x45 photo the half width is CInt(450/45*35/2) = 175.
+                        Dim photoHeight As Integer = CInt(((ChinHeadHeight / 34) * 45))
+                        Dim halfWidth As Integer = CInt((((photoHeight / _localsettings.PhotoSize.Height) * _localsettings.PhotoSize.Width)) / 2)
+                        Dim topSpace As Integer = CInt(((ChinHeadHeight / 34) * 4))
 
-                        sPoint = New Point(CInt(xCenter - pphoto1), CInt(yHead - ptree))
-                        ePoint = New Point(CInt(xCenter + pphoto1), CInt(yHead - ptree + pphoto))
+                        sPoint = New Point(xCenter - halfWidth, yHead - topSpace)
+                        ePoint = New Point(xCenter + halfWidth, yHead - topSpace + photoHeight)
 
                         ' The check is done in display points against the picture box. With
                         ' MovingLimit set the result is rejected and Undo() is called; otherwise
@@ -611,12 +611,12 @@ Public Class MainCanvas
                         ' hundredths, and AutoTop sets the space above the head in the same units.
                         ' With AutoFace 0 the quotient is infinite and CInt throws
                         ' OverflowException.
-                        Dim pphoto As Integer = CInt(((ChinHeadHeight / My.Settings.AutoFace) * 100))
-                        Dim pphoto1 As Integer = CInt((((pphoto / _localsettings.PhotoSize.Height) * _localsettings.PhotoSize.Width)) / 2)
-                        Dim ptree As Integer = CInt(((ChinHeadHeight / My.Settings.AutoFace) * My.Settings.AutoTop))
+                        Dim photoHeight As Integer = CInt(((ChinHeadHeight / My.Settings.AutoFace) * 100))
+                        Dim halfWidth As Integer = CInt((((photoHeight / _localsettings.PhotoSize.Height) * _localsettings.PhotoSize.Width)) / 2)
+                        Dim topSpace As Integer = CInt(((ChinHeadHeight / My.Settings.AutoFace) * My.Settings.AutoTop))
 
-                        sPoint = New Point(CInt(xCenter - pphoto1), CInt(yHead - ptree))
-                        ePoint = New Point(CInt(xCenter + pphoto1), CInt(yHead - ptree + pphoto))
+                        sPoint = New Point(xCenter - halfWidth, yHead - topSpace)
+                        ePoint = New Point(xCenter + halfWidth, yHead - topSpace + photoHeight)
 
                         If sPoint.X < 0 OrElse sPoint.Y < 0 OrElse ePoint.X > pbxMain.Width OrElse ePoint.Y > pbxMain.Height Then
                             If Me.MovingLimit Then

@@ -303,7 +303,7 @@ Partial Public Class MainForm
             Select Case MessageBox.Show("同じ画像が登録されています。" & vbCrLf & "証明写真BOXのデータを上書きしますか？", _appTitle, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 Case Windows.Forms.DialogResult.No
                 Case Windows.Forms.DialogResult.Yes
-                    data.Image = DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).image2
+                    data.Image = DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).FullSizeImage
                     data.Thumbnail = DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).thumbnail(280)
                     CommonMethods.CreatePhotoData(data, False)
                     ' Remove then Add replaces the entry under the same ID.
@@ -319,7 +319,7 @@ Partial Public Class MainForm
             End Select
         End If
 
-        data.Image = DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).image2
+        data.Image = DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).FullSizeImage
         data.Thumbnail = DirectCast(TabControl.SelectedTab.Controls(0), MainCanvas).thumbnail(280)
 
         Dim dlg As New PhotoBoxAddForm
