@@ -47,10 +47,10 @@ Public Class CommonMethods
             'ファイルを開く
             Using fs As New FileStream(appPath & "\stsuku\PhotoSize.xml", FileMode.Open, FileAccess.Read)
                 '読み込んで逆シリアル化する
-                Dim objA As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
+                Dim result As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
                 '閉じる
                 fs.Close()
-                Return objA
+                Return result
             End Using
         Else
             Return InitPhotoSize()
@@ -86,10 +86,10 @@ Public Class CommonMethods
             'ファイルを開く
             Using fs As New FileStream(appPath & "\stsuku\PrintSize.xml", FileMode.Open, FileAccess.Read)
                 '読み込んで逆シリアル化する
-                Dim objA As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
+                Dim result As SizeSetCollection = DirectCast(serializer.Deserialize(fs), SizeSetCollection)
                 '閉じる
                 fs.Close()
-                Return objA
+                Return result
             End Using
         Else
             Return InitPrintSize()
@@ -126,10 +126,10 @@ Public Class CommonMethods
             'ファイルを開く
             Using fs As New FileStream(appPath & "\stsuku\DefaultSettings.xml", FileMode.Open, FileAccess.Read)
                 '読み込んで逆シリアル化する
-                Dim objA As Settings = DirectCast(serializer.Deserialize(fs), Settings)
+                Dim result As Settings = DirectCast(serializer.Deserialize(fs), Settings)
                 '閉じる
                 fs.Close()
-                Return objA
+                Return result
             End Using
         Else
             ' A new Settings object is returned when no file exists, so callers always get an
@@ -168,7 +168,7 @@ Public Class CommonMethods
             Using fs As New FileStream(appPath & "\PhotoBox.xml", FileMode.Open, FileAccess.Read)
                 '読み込んで逆シリアル化する
                 Dim box As PhotoBox = DirectCast(serializer.Deserialize(fs), PhotoBox)
-                Dim objA As New PhotoBox
+                Dim result As New PhotoBox
                 '閉じる
                 fs.Close()
                 ' Entries whose folder, image.jpg or thumbnail.jpg is missing are dropped from the
@@ -177,9 +177,9 @@ Public Class CommonMethods
                     If Not Directory.Exists(appPath & "\" & item.ID) Then Continue For
                     If Not File.Exists(appPath & "\" & item.ID & "\image.jpg") Then Continue For
                     If Not File.Exists(appPath & "\" & item.ID & "\thumbnail.jpg") Then Continue For
-                    objA.Add(item)
+                    result.Add(item)
                 Next
-                Return objA
+                Return result
             End Using
         Else
             Return New PhotoBox
@@ -256,13 +256,13 @@ Public Class CommonMethods
         Return _EncoderParameters
     End Function
 
-    Public Shared Function GetImageCodecInfo(ByVal mineType As String) As ImageCodecInfo
+    Public Shared Function GetImageCodecInfo(ByVal mimeType As String) As ImageCodecInfo
         Dim infos() As ImageCodecInfo = ImageCodecInfo.GetImageEncoders()
         Dim info As ImageCodecInfo
         For Each info In infos
             ' The match is an exact, case-sensitive string compare. If no encoder matches, Nothing
             ' is returned.
-            If info.MimeType = mineType Then
+            If info.MimeType = mimeType Then
                 Return info
             End If
         Next
@@ -312,7 +312,7 @@ Public Class CommonMethods
         '印刷位置
         Dim baseP As New Point(0, 0)
         '印刷枚数
-        Dim SetAmout As Integer = 0
+        Dim SetAmount As Integer = 0
         Dim maxHeight As Single
         Try
             Do While True
@@ -329,9 +329,9 @@ Public Class CommonMethods
                 If maxHeight < photoSize.Height Then
                     maxHeight = photoSize.Height
                 End If
-                SetAmout += 1
+                SetAmount += 1
             Loop
-            Return SetAmout
+            Return SetAmount
         Catch ex As Exception
             Return 0
         End Try
@@ -350,14 +350,14 @@ Public Class CommonMethods
         '印刷位置
         Dim baseP As New Point(0, 0)
         '印刷枚数
-        Dim SetAmout As Integer = 0
-        Dim SetAmout2 As Integer = 0
+        Dim SetAmount As Integer = 0
+        Dim SetAmount2 As Integer = 0
         Dim tmp As SizeF
         Dim isSet2 As Boolean
         Dim maxHeight As Single
         Try
             Do While True
-                If SetAmout < amount Then
+                If SetAmount < amount Then
                     tmp = photoSize
                     isSet2 = False
                 Else
@@ -386,18 +386,18 @@ Public Class CommonMethods
                     If maxHeight < photoSize.Height Then
                         maxHeight = photoSize.Height
                     End If
-                    SetAmout += 1
+                    SetAmount += 1
                 Else
                     baseP.X += (photoSize2.Width + periodSpaceX)
                     If maxHeight < photoSize2.Height Then
                         maxHeight = photoSize2.Height
                     End If
-                    SetAmout2 += 1
+                    SetAmount2 += 1
                 End If
             Loop
-            ' SetAmout2 includes the photos placed in row-end gaps, so it can be nonzero even when
+            ' SetAmount2 includes the photos placed in row-end gaps, so it can be nonzero even when
             ' fewer than `amount` first-size photos fit.
-            Return SetAmout2
+            Return SetAmount2
         Catch ex As Exception
             Return 0
         End Try

@@ -92,7 +92,7 @@ Public Class PhotoBoxDataComparer
 		Case ComparerMode.Size
 			' Only the height is compared, so two photos with the same height and different
 			' widths rank as equal. If Settings is Nothing, this line throws.
-			result = Integer.Parse(CStr(itemX.Settings.PhotoSize.Height)).CompareTo(Integer.Parse(CStr(itemY.Settings.PhotoSize.Height)))
+			result = itemX.Settings.PhotoSize.Height.CompareTo(itemY.Settings.PhotoSize.Height)
 		End Select
 
 

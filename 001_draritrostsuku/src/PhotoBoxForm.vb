@@ -45,13 +45,13 @@ Public Class PhotoBoxForm
     Private Sub CreateImageList()
         Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\stsuku"
         Dim width As Integer = 120
-        Dim heigth As Integer = 120
+        Dim height As Integer = 120
         Dim padding As Integer = 10
 
         ' Set these before adding any image, because changing ColorDepth or ImageSize on an
         ' ImageList drops the images it already holds.
         Me.ImageList1.ColorDepth = ColorDepth.Depth32Bit
-        Me.ImageList1.ImageSize = New Size(width, heigth)
+        Me.ImageList1.ImageSize = New Size(width, height)
         Me.ListView1.LargeImageList = Me.ImageList1
 
         For Each data As PhotoBoxData In Me.box.Items()
@@ -65,7 +65,7 @@ Public Class PhotoBoxForm
                 Dim fs As New FileStream(path & "\" & data.ID & "\thumbnail.jpg", FileMode.Open, FileAccess.Read)
                 bmp = System.Drawing.Image.FromStream(fs)
                 Dim thumb As System.Drawing.Image
-                thumb = createThumbnail(bmp, width, heigth, padding)
+                thumb = createThumbnail(bmp, width, height, padding)
                 ' thumb is not disposed: the ImageList may build its own copy from it only when the
                 ' list is first drawn (Mono does).
                 Me.ImageList1.Images.Add(data.ID, thumb)
@@ -87,8 +87,8 @@ Public Class PhotoBoxForm
         ' The white fill shows in the margins left around the scaled image.
         g.FillRectangle(Brushes.White, 0, 0, w, h)
         'paddingを考慮し、はみ出ない最大の大きさを求める
-        Dim scalew As Double = CDbl((w - padding * 2) / image.Width)
-        Dim scaleh As Double = CDbl((h - padding * 2) / image.Height)
+        Dim scalew As Double = (w - padding * 2) / image.Width
+        Dim scaleh As Double = (h - padding * 2) / image.Height
         Dim scale As Double = Math.Min(scalew, scaleh)
         '求めた大きさを利用して描写する位置を算出する
         Dim x As Integer = CInt(image.Width * scale)

@@ -1,6 +1,5 @@
 Imports System.Drawing.Printing
 Imports System.Runtime.InteropServices
-Imports cmnlib.Geometry
 
 ''' <summary>
 ''' Print settings dialog. It shows the layout in a live preview and writes the chosen values to

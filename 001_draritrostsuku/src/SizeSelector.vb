@@ -85,7 +85,6 @@ Public Class SizeSelector
         ListView1.Items.Clear()
         Dim SizeSet As SizeSet
         For Each SizeSet In SizeSetCollection.Items.ToArray()
-            Dim LV As New ListViewItem
             ListView1.Items.Add(New ListViewItem(New String() {SizeSet.Name, CStr(SizeSet.Height), CStr(SizeSet.Width)}))
 
         Next
