@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 2 to 7 (open photos, mark the region, passport and auto trimming, tilt, rotate and undo),
+''' Opening photos, marking the region, passport and auto trimming, tilt, rotating and undo,
 ''' the canvas driven through its own mouse and key handlers.
 ''' </summary>
 Public Class CanvasTests

@@ -1,4 +1,4 @@
-''' <summary>Image corrections (job 8) and version information (job 18), through the main window's menus.</summary>
+''' <summary>Image corrections and version information, through the main window's menus.</summary>
 Public Class CorrectionTests
 
     <Fact>

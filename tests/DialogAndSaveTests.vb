@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Issue 5 dialogs, saving as a file (job 10) and option settings (job 15).</summary>
+''' <summary>The brightness, quick setup and border dialogs, saving as a file and option settings.</summary>
 Public Class DialogAndSaveTests
     Private Shared ReadOnly S As Global.draritro.stsuku.My.MySettings = Global.draritro.stsuku.My.MySettings.Default
 

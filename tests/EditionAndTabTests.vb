@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Jobs 9 (output settings), 16 (licence keys and edition) and 20 (tabs and closing), then the
+''' Output settings, licence keys and edition, and tabs and closing, then the
 ''' rules they rest on. No working licence key is made or used: only strings that fail.
 ''' </summary>
 Public Class EditionAndTabTests

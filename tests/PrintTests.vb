@@ -2,7 +2,7 @@ Imports System.Drawing.Printing
 Imports System.IO
 
 ''' <summary>
-''' Printing (job 11) through the PDF printer that stands in for a real one, and the layout rules it
+''' Printing through the PDF printer that stands in for a real one, and the layout rules it
 ''' rests on. Unlicensed here, so prints carry the SAMPLE stamp.
 ''' </summary>
 Public Class PrintTests

@@ -1,4 +1,4 @@
-''' <summary>Jobs 12 (photo box) and 14 (size lists), and the settings kept on disk that they rest on.</summary>
+''' <summary>The photo box and the size lists, and the settings kept on disk that they rest on.</summary>
 Public Class SizeAndBoxTests
     Private Shared ReadOnly AppDir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "stsuku")
     Private Shared ReadOnly BoxDir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "stsuku")

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Xml.Serialization
 
 ''' <summary>
-''' Version check (job 17) against the version server stand-in, python3's http.server, started here
+''' Version check against the version server stand-in, python3's http.server, started here
 ''' on 127.0.0.1 and a free port of its own, serving version files written by the test.
 ''' </summary>
 Public Class VersionTests
@@ -67,7 +67,7 @@ Public Class VersionTests
     End Sub
 
     ''' <summary>
-    ''' Help and purchase links (job 19) reach the browser stand-in, put on PATH by stubs/browser/install
+    ''' Help and purchase links reach the browser stand-in, put on PATH by stubs/browser/install
     ''' as the README's start command does; the purchase links show in the normal edition.
     ''' </summary>
     <Fact>
