@@ -673,9 +673,8 @@ Public Class MainCanvasBase
         Dim g = Graphics.FromImage(bmp)
         g.Clear(Color.White)
 
-        Dim c As String = "顔の傾き補正(水平)"
         ' This is pushed before _inputBitmap is replaced, so the entry holds the untilted bitmap.
-        Call Me.InsertUndoStack(c, True)
+        Call Me.InsertUndoStack("顔の傾き補正(水平)", True)
 
         Dim rotateCenter As New Point(bmp.Width / 2, bmp.Height / 2)
         ' Appended transforms apply in order. They centre the source in the larger canvas, move
@@ -712,8 +711,7 @@ Public Class MainCanvasBase
         Dim g = Graphics.FromImage(bmp)
         g.Clear(Color.White)
 
-        Dim c As String = "顔の傾き補正(垂直)"
-        Call Me.InsertUndoStack(c, True)
+        Call Me.InsertUndoStack("顔の傾き補正(垂直)", True)
 
         Dim rotateCenter As New Point(bmp.Width / 2, bmp.Height / 2)
         g.TranslateTransform((bmp.Width - _inputBitmap.Width) / 2, (bmp.Height - _inputBitmap.Height) / 2)
@@ -955,23 +953,23 @@ Public Class MainCanvasBase
                 If (e.Button = MouseButtons.Left) Then
                     Dim rpn As New Pen(Color.Navy, Me.DragLineWidth)
                     Dim psPos As Point
-                    Dim peaPos As Point
+                    Dim pePos As Point
                     rpn.DashStyle = Drawing2D.DashStyle.Dash
                     pbxMain.Refresh()
                     ePos = e.Location
-                    GetNewPoints(psPos, peaPos)
-                    grphc.DrawRectangle(rpn, psPos.X, psPos.Y, peaPos.X - psPos.X, peaPos.Y - psPos.Y)
+                    GetNewPoints(psPos, pePos)
+                    grphc.DrawRectangle(rpn, psPos.X, psPos.Y, pePos.X - psPos.X, pePos.Y - psPos.Y)
                     If Me.ellipseClip Then
-                        grphc.DrawEllipse(rpn, psPos.X, psPos.Y, peaPos.X - psPos.X, peaPos.Y - psPos.Y)
+                        grphc.DrawEllipse(rpn, psPos.X, psPos.Y, pePos.X - psPos.X, pePos.Y - psPos.Y)
                     End If
-                    CreatePreview(psPos, peaPos)
+                    CreatePreview(psPos, pePos)
 
-                    Dim center As New Point(CInt((psPos.X + peaPos.X) / 2), CInt((psPos.Y + peaPos.Y) / 2))
+                    Dim center As New Point(CInt((psPos.X + pePos.X) / 2), CInt((psPos.Y + pePos.Y) / 2))
                     If (_drawHCenter) Then
-                        grphc.DrawLine(Pens.Red, center.X, psPos.Y, center.X, peaPos.Y)
+                        grphc.DrawLine(Pens.Red, center.X, psPos.Y, center.X, pePos.Y)
                     End If
                     If (_drawVCenter) Then
-                        grphc.DrawLine(Pens.Red, psPos.X, center.Y, peaPos.X, center.Y)
+                        grphc.DrawLine(Pens.Red, psPos.X, center.Y, pePos.X, center.Y)
                     End If
                     rpn.Dispose()
 
