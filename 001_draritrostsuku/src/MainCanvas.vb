@@ -444,10 +444,10 @@ Public Class MainCanvas
         ' x and y are the paper width and height. The label goes along the bottom right edge and
         ' again vertically down the right edge. The separator is dropped when either part is
         ' empty.
-        Dim sep As String = " - ", strMessage As String, dblsize As Single = 10.0F, dblmgin As Single = 10.0F
+        Dim sep As String = " - ", strMessage As String, dblsize As Single = 10.0F, dblMargin As Single = 10.0F
 
         dblsize = My.Settings.DrawStringSize
-        dblmgin = My.Settings.DrawStringMargin
+        dblMargin = My.Settings.DrawStringMargin
 
         If sizename.Length = 0 OrElse filename.Length = 0 Then
             sep = ""
@@ -468,11 +468,11 @@ Public Class MainCanvas
 
         gp.AddString(strMessage, fnt.FontFamily, fnt.Style, fnt.SizeInPoints / 72.0F * 25.4F, New PointF(0.0F, 0.0F), sf) : b = gp.GetBounds() : sz = b.Size
         ' Moving left by a further sz.Height keeps the horizontal label clear of the vertical one.
-        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, x - sz.Width - sz.Height - dblmgin - b.X, y - sz.Height - dblmgin - b.Y)) : g.FillPath(bsh, gp)
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, x - sz.Width - sz.Height - dblMargin - b.X, y - sz.Height - dblMargin - b.Y)) : g.FillPath(bsh, gp)
 
         ' Turned 90° clockwise to read downwards (libgdiplus ignores DirectionVertical in a path).
         gp.Transform(New Drawing2D.Matrix(0, 1, -1, 0, 0, 0)) : b = gp.GetBounds() : sz = b.Size
-        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, x - sz.Width - dblmgin - b.X, 0.0F + dblmgin - b.Y)) : g.FillPath(bsh, gp)
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, x - sz.Width - dblMargin - b.X, 0.0F + dblMargin - b.Y)) : g.FillPath(bsh, gp)
 
         fnt.Dispose()
     End Sub
@@ -484,10 +484,10 @@ Public Class MainCanvas
 
         ' Draws the same text at the top-left and bottom-right corners of the printable area,
         ' inset by the margin.
-        Dim dblsize As Single = 10.0F, dblmgin As Single = 10.0F
+        Dim dblsize As Single = 10.0F, dblMargin As Single = 10.0F
 
         dblsize = My.Settings.DrawStringSize
-        dblmgin = My.Settings.DrawStringMargin
+        dblMargin = My.Settings.DrawStringMargin
 
         Dim fnt As Font = New Font("Meiryo UI", dblsize)
         Dim sf As StringFormat = New StringFormat()
@@ -499,8 +499,8 @@ Public Class MainCanvas
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
 
         gp.AddString(str, fnt.FontFamily, fnt.Style, fnt.SizeInPoints / 72.0F * 25.4F, New PointF(0.0F, 0.0F), sf) : b = gp.GetBounds() : sz = b.Size
-        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, left + dblmgin - b.X, top + dblmgin - b.Y)) : g.FillPath(bsh, gp) : b = gp.GetBounds()
-        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, right - sz.Width - dblmgin - b.X, bottom - sz.Height - dblmgin - b.Y)) : g.FillPath(bsh, gp)
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, left + dblMargin - b.X, top + dblMargin - b.Y)) : g.FillPath(bsh, gp) : b = gp.GetBounds()
+        gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, right - sz.Width - dblMargin - b.X, bottom - sz.Height - dblMargin - b.Y)) : g.FillPath(bsh, gp)
 
         fnt.Dispose()
 

@@ -1543,13 +1543,13 @@ Public Class MainCanvasBase
                 End If
 
                 ''切り出し範囲の作成
-                Dim cutRectIs As New Rectangle(CInt(sPos.X / _scale),
+                Dim cutRect As New Rectangle(CInt(sPos.X / _scale),
                                                CInt(sPos.Y / _scale),
                                                CInt((ePos.X - sPos.X) / _scale),
                                                CInt((ePos.Y - sPos.Y) / _scale))
 
                 ''書き込み先のPreviewBitmapとGraphicsを設定
-                resultBMP = New Bitmap(cutRectIs.Width, cutRectIs.Height)
+                resultBMP = New Bitmap(cutRect.Width, cutRect.Height)
                 ' The cut is the box divided by _scale. At 0.33, a box (33,66)-(99,165) reads a
                 ' 200×300 area at (100,200), and the result has that size.
                 grphc = Graphics.FromImage(resultBMP)
@@ -1567,7 +1567,7 @@ Public Class MainCanvasBase
                     grphcPath.AddRectangle(grphc.VisibleClipBounds)
                 End If
 
-                grphc.DrawImage(_inputBitmap, grphc.VisibleClipBounds, cutRectIs, GraphicsUnit.Pixel)
+                grphc.DrawImage(_inputBitmap, grphc.VisibleClipBounds, cutRect, GraphicsUnit.Pixel)
 
                 If Me.smoothingClip Then
                     ' The brush is transparent at the centre and InitialColor at the path edge.
