@@ -6,8 +6,6 @@ Partial Public Class MainForm
 #Region "フォーム変数"
 #End Region
 
-    'Windows フォーム デザイナで必要です。
-
 #Region "ファイルメニュー"
     ''' <summary>
     ''' Closes the selected tab and moves selection to the tab on its left. An unsaved canvas asks

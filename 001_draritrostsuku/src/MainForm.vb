@@ -124,5 +124,6 @@ Partial Public Class MainForm
     Public CodeMulti As String = "TK783NYHN9"
     Private flgAllTabRemove As Boolean = False
 
+    'Windows フォーム デザイナで必要です。
     Private components As System.ComponentModel.IContainer
 End Class
