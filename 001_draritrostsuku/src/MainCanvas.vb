@@ -431,6 +431,7 @@ Public Class MainCanvas
         gp.AddString(str, fnt.FontFamily, fnt.Style, fnt.SizeInPoints / 72.0F * 25.4F, New PointF(x + 1.0F, y + 1.0F), sf)
         g.FillPath(bsh, gp)
         fnt.Dispose()
+        gp.Dispose()
     End Sub
     Protected Sub DrawStringBlue(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal str As String)
         Me.DrawString(g, x, y, str, Brushes.Blue)
@@ -475,6 +476,7 @@ Public Class MainCanvas
         gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, x - sz.Width - dblMargin - b.X, 0.0F + dblMargin - b.Y)) : g.FillPath(bsh, gp)
 
         fnt.Dispose()
+        gp.Dispose()
     End Sub
 
     ''' <summary>
@@ -503,6 +505,7 @@ Public Class MainCanvas
         gp.Transform(New Drawing2D.Matrix(1, 0, 0, 1, right - sz.Width - dblMargin - b.X, bottom - sz.Height - dblMargin - b.Y)) : g.FillPath(bsh, gp)
 
         fnt.Dispose()
+        gp.Dispose()
 
     End Sub
 
