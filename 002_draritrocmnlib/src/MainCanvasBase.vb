@@ -1544,9 +1544,9 @@ Public Class MainCanvasBase
 
                 ''切り出し範囲の作成
                 Dim cutRect As New Rectangle(CInt(sPos.X / _scale),
-                                               CInt(sPos.Y / _scale),
-                                               CInt((ePos.X - sPos.X) / _scale),
-                                               CInt((ePos.Y - sPos.Y) / _scale))
+                                             CInt(sPos.Y / _scale),
+                                             CInt((ePos.X - sPos.X) / _scale),
+                                             CInt((ePos.Y - sPos.Y) / _scale))
 
                 ''書き込み先のPreviewBitmapとGraphicsを設定
                 resultBMP = New Bitmap(cutRect.Width, cutRect.Height)
